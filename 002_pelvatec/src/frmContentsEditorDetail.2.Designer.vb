@@ -1,0 +1,4 @@
+Partial Public Class frmContentsEditorDetail
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,998 @@
+Partial Public Class frmContentsEditorDetail
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows フォーム デザイナで生成されたコード "
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmContentsEditorDetail))
+        Me.btnMovePrev = New System.Windows.Forms.Button
+        Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
+        Me.dsnayutadb1 = New pelvatec.dsNayutadb
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.btnOutput = New System.Windows.Forms.Button
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.btnMoveFirst = New System.Windows.Forms.Button
+        Me.btn戻る = New System.Windows.Forms.Button
+        Me.btn削除 = New System.Windows.Forms.Button
+        Me.btnImport = New System.Windows.Forms.Button
+        Me.btn新規追加 = New System.Windows.Forms.Button
+        Me.btn選択 = New System.Windows.Forms.Button
+        Me.btnMoveNext = New System.Windows.Forms.Button
+        Me.btnクリア = New System.Windows.Forms.Button
+        Me.txtNaiyo = New System.Windows.Forms.TextBox
+        Me.btn問題編集 = New System.Windows.Forms.Button
+        Me.txtCategory3 = New System.Windows.Forms.TextBox
+        Me.txtCategory2 = New System.Windows.Forms.TextBox
+        Me.txtCategory1 = New System.Windows.Forms.TextBox
+        Me.txtContents_name = New System.Windows.Forms.TextBox
+        Me.btn登録 = New System.Windows.Forms.Button
+        Me.txtContents_code = New System.Windows.Forms.TextBox
+        Me.btnMoveLast = New System.Windows.Forms.Button
+        Me.btnUp = New System.Windows.Forms.Button
+        Me.btnDown = New System.Windows.Forms.Button
+        Me.btn質問票編集 = New System.Windows.Forms.Button
+        Me.txtDContents_name = New System.Windows.Forms.TextBox
+        Me.txtDUrl = New System.Windows.Forms.TextBox
+        Me.txtDNaiyo = New System.Windows.Forms.TextBox
+        Me.rdoReport = New System.Windows.Forms.RadioButton
+        Me.rdoShitsumonhyou = New System.Windows.Forms.RadioButton
+        Me.rdoTest = New System.Windows.Forms.RadioButton
+        Me.rdoNormal = New System.Windows.Forms.RadioButton
+        Me.btn確認表示 = New System.Windows.Forms.Button
+        Me.btn成績管理 = New System.Windows.Forms.Button
+        Me.btn回答票管理 = New System.Windows.Forms.Button
+        Me.txtCopyright = New System.Windows.Forms.TextBox
+        Me.txtSeqno = New System.Windows.Forms.TextBox
+        Me.StatusBar1 = New System.Windows.Forms.StatusBar
+        Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.grdResult = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.DataGridTextBoxColumn1 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.DataGridTextBoxColumn2 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.DataGridTextBoxColumn3 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.DataGridTextBoxColumn4 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.DataGridTextBoxColumn5 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.DataGridTextBoxColumn6 = New System.Windows.Forms.DataGridTextBoxColumn
+        Me.TabPage2 = New System.Windows.Forms.TabPage
+        Me.lblUrl = New System.Windows.Forms.Label
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtTourokusya_name = New System.Windows.Forms.TextBox
+        Me.Label25 = New System.Windows.Forms.Label
+        Me.txtKoushinsya_name = New System.Windows.Forms.TextBox
+        Me.txtKoushinsya_code = New System.Windows.Forms.TextBox
+        Me.txtKoushin_nichiji = New System.Windows.Forms.TextBox
+        Me.txtTourokusya_code = New System.Windows.Forms.TextBox
+        Me.txtTouroku_Nichiji = New System.Windows.Forms.TextBox
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.TabPage3 = New System.Windows.Forms.TabPage
+        Me.AxWebBrowser1 = New AxSHDocVw.AxWebBrowser
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.lblDataCount = New System.Windows.Forms.Label
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dsnayutadb1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        CType(Me.grdResult, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabPage2.SuspendLayout()
+        Me.TabPage3.SuspendLayout()
+        CType(Me.AxWebBrowser1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'btnMovePrev
+        '
+        Me.btnMovePrev.BackColor = System.Drawing.Color.LightCyan
+        Me.btnMovePrev.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnMovePrev.Location = New System.Drawing.Point(48, 507)
+        Me.btnMovePrev.Name = "btnMovePrev"
+        Me.btnMovePrev.Size = New System.Drawing.Size(40, 34)
+        Me.btnMovePrev.TabIndex = 2
+        Me.btnMovePrev.Text = "<"
+        Me.ToolTip1.SetToolTip(Me.btnMovePrev, "ひとつ前のデータに移動します")
+        '
+        'StatusBarPanel1
+        '
+        Me.StatusBarPanel1.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+        Me.StatusBarPanel1.Text = "メッセージ表示"
+        Me.StatusBarPanel1.Width = 738
+        '
+        'dsnayutadb1
+        '
+        Me.dsnayutadb1.DataSetName = "dsnayutadb"
+        Me.dsnayutadb1.Locale = New System.Globalization.CultureInfo("ja-JP")
+        '
+        'Timer1
+        '
+        Me.Timer1.Enabled = True
+        '
+        'btnOutput
+        '
+        Me.btnOutput.BackColor = System.Drawing.Color.LightCyan
+        Me.btnOutput.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnOutput.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnOutput.Location = New System.Drawing.Point(552, 507)
+        Me.btnOutput.Name = "btnOutput"
+        Me.btnOutput.Size = New System.Drawing.Size(80, 64)
+        Me.btnOutput.TabIndex = 11
+        Me.btnOutput.Text = "エクスポート"
+        Me.ToolTip1.SetToolTip(Me.btnOutput, "現在表示されているデータをファイルに出力します")
+        '
+        'btnMoveFirst
+        '
+        Me.btnMoveFirst.BackColor = System.Drawing.Color.LightCyan
+        Me.btnMoveFirst.Location = New System.Drawing.Point(8, 507)
+        Me.btnMoveFirst.Name = "btnMoveFirst"
+        Me.btnMoveFirst.Size = New System.Drawing.Size(40, 34)
+        Me.btnMoveFirst.TabIndex = 1
+        Me.btnMoveFirst.Text = "|<"
+        Me.ToolTip1.SetToolTip(Me.btnMoveFirst, "先頭のデータに移動します")
+        '
+        'btn戻る
+        '
+        Me.btn戻る.BackColor = System.Drawing.Color.LightCyan
+        Me.btn戻る.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn戻る.Location = New System.Drawing.Point(800, 507)
+        Me.btn戻る.Name = "btn戻る"
+        Me.btn戻る.Size = New System.Drawing.Size(80, 64)
+        Me.btn戻る.TabIndex = 13
+        Me.btn戻る.Text = "戻る"
+        Me.ToolTip1.SetToolTip(Me.btn戻る, "元の画面に戻ります")
+        '
+        'btn削除
+        '
+        Me.btn削除.BackColor = System.Drawing.Color.LightCyan
+        Me.btn削除.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn削除.Location = New System.Drawing.Point(392, 507)
+        Me.btn削除.Name = "btn削除"
+        Me.btn削除.Size = New System.Drawing.Size(80, 64)
+        Me.btn削除.TabIndex = 9
+        Me.btn削除.Text = "削除"
+        Me.ToolTip1.SetToolTip(Me.btn削除, "選択された行のデータを削除します")
+        '
+        'btnImport
+        '
+        Me.btnImport.BackColor = System.Drawing.Color.LightCyan
+        Me.btnImport.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnImport.Location = New System.Drawing.Point(632, 507)
+        Me.btnImport.Name = "btnImport"
+        Me.btnImport.Size = New System.Drawing.Size(80, 64)
+        Me.btnImport.TabIndex = 12
+        Me.btnImport.Text = "インポート"
+        Me.ToolTip1.SetToolTip(Me.btnImport, "データをインポートします")
+        '
+        'btn新規追加
+        '
+        Me.btn新規追加.BackColor = System.Drawing.Color.LightCyan
+        Me.btn新規追加.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn新規追加.Location = New System.Drawing.Point(312, 507)
+        Me.btn新規追加.Name = "btn新規追加"
+        Me.btn新規追加.Size = New System.Drawing.Size(80, 64)
+        Me.btn新規追加.TabIndex = 8
+        Me.btn新規追加.Text = "新規追加"
+        Me.ToolTip1.SetToolTip(Me.btn新規追加, "新しいデータを追加します")
+        '
+        'btn選択
+        '
+        Me.btn選択.BackColor = System.Drawing.Color.LightCyan
+        Me.btn選択.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn選択.Location = New System.Drawing.Point(472, 507)
+        Me.btn選択.Name = "btn選択"
+        Me.btn選択.Size = New System.Drawing.Size(80, 64)
+        Me.btn選択.TabIndex = 10
+        Me.btn選択.Text = "選択"
+        Me.ToolTip1.SetToolTip(Me.btn選択, "選択された行のデータを編集します")
+        '
+        'btnMoveNext
+        '
+        Me.btnMoveNext.BackColor = System.Drawing.Color.LightCyan
+        Me.btnMoveNext.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnMoveNext.Location = New System.Drawing.Point(88, 507)
+        Me.btnMoveNext.Name = "btnMoveNext"
+        Me.btnMoveNext.Size = New System.Drawing.Size(40, 34)
+        Me.btnMoveNext.TabIndex = 3
+        Me.btnMoveNext.Text = ">"
+        Me.ToolTip1.SetToolTip(Me.btnMoveNext, "次のデータに移動します")
+        '
+        'btnクリア
+        '
+        Me.btnクリア.BackColor = System.Drawing.Color.LightCyan
+        Me.btnクリア.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnクリア.Location = New System.Drawing.Point(232, 507)
+        Me.btnクリア.Name = "btnクリア"
+        Me.btnクリア.Size = New System.Drawing.Size(80, 64)
+        Me.btnクリア.TabIndex = 7
+        Me.btnクリア.Text = "画面クリア"
+        Me.ToolTip1.SetToolTip(Me.btnクリア, "画面の項目をクリアします")
+        '
+        'txtNaiyo
+        '
+        Me.txtNaiyo.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtNaiyo.Location = New System.Drawing.Point(400, 72)
+        Me.txtNaiyo.MaxLength = 1000
+        Me.txtNaiyo.Multiline = True
+        Me.txtNaiyo.Name = "txtNaiyo"
+        Me.txtNaiyo.ReadOnly = True
+        Me.txtNaiyo.Size = New System.Drawing.Size(256, 72)
+        Me.txtNaiyo.TabIndex = 87
+        Me.txtNaiyo.TabStop = False
+        Me.txtNaiyo.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtNaiyo, "メモを入力して下さい")
+        '
+        'btn問題編集
+        '
+        Me.btn問題編集.BackColor = System.Drawing.Color.LightCyan
+        Me.btn問題編集.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn問題編集.Location = New System.Drawing.Point(408, 152)
+        Me.btn問題編集.Name = "btn問題編集"
+        Me.btn問題編集.Size = New System.Drawing.Size(80, 64)
+        Me.btn問題編集.TabIndex = 9
+        Me.btn問題編集.Text = "問題編集"
+        Me.ToolTip1.SetToolTip(Me.btn問題編集, "コンテンツ内容編集画面を呼び出します")
+        '
+        'txtCategory3
+        '
+        Me.txtCategory3.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtCategory3.Location = New System.Drawing.Point(120, 120)
+        Me.txtCategory3.MaxLength = 30
+        Me.txtCategory3.Name = "txtCategory3"
+        Me.txtCategory3.ReadOnly = True
+        Me.txtCategory3.Size = New System.Drawing.Size(144, 22)
+        Me.txtCategory3.TabIndex = 4
+        Me.txtCategory3.TabStop = False
+        Me.txtCategory3.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtCategory3, "カテゴリ３を入力して下さい")
+        '
+        'txtCategory2
+        '
+        Me.txtCategory2.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtCategory2.Location = New System.Drawing.Point(120, 96)
+        Me.txtCategory2.MaxLength = 30
+        Me.txtCategory2.Name = "txtCategory2"
+        Me.txtCategory2.ReadOnly = True
+        Me.txtCategory2.Size = New System.Drawing.Size(144, 22)
+        Me.txtCategory2.TabIndex = 3
+        Me.txtCategory2.TabStop = False
+        Me.txtCategory2.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtCategory2, "カテゴリ２を入力して下さい")
+        '
+        'txtCategory1
+        '
+        Me.txtCategory1.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtCategory1.Location = New System.Drawing.Point(120, 72)
+        Me.txtCategory1.MaxLength = 30
+        Me.txtCategory1.Name = "txtCategory1"
+        Me.txtCategory1.ReadOnly = True
+        Me.txtCategory1.Size = New System.Drawing.Size(144, 22)
+        Me.txtCategory1.TabIndex = 2
+        Me.txtCategory1.TabStop = False
+        Me.txtCategory1.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtCategory1, "カテゴリ１を入力して下さい")
+        '
+        'txtContents_name
+        '
+        Me.txtContents_name.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtContents_name.Location = New System.Drawing.Point(120, 48)
+        Me.txtContents_name.MaxLength = 100
+        Me.txtContents_name.Name = "txtContents_name"
+        Me.txtContents_name.ReadOnly = True
+        Me.txtContents_name.Size = New System.Drawing.Size(144, 22)
+        Me.txtContents_name.TabIndex = 1
+        Me.txtContents_name.TabStop = False
+        Me.txtContents_name.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtContents_name, "コンテンツ名を入力して下さい")
+        '
+        'btn登録
+        '
+        Me.btn登録.BackColor = System.Drawing.Color.LightCyan
+        Me.btn登録.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btn登録.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn登録.Location = New System.Drawing.Point(328, 216)
+        Me.btn登録.Name = "btn登録"
+        Me.btn登録.Size = New System.Drawing.Size(80, 64)
+        Me.btn登録.TabIndex = 8
+        Me.btn登録.Text = "登録・更新"
+        Me.ToolTip1.SetToolTip(Me.btn登録, "入力されたデータをＤＢに登録します")
+        '
+        'txtContents_code
+        '
+        Me.txtContents_code.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtContents_code.ImeMode = System.Windows.Forms.ImeMode.Disable
+        Me.txtContents_code.Location = New System.Drawing.Point(120, 24)
+        Me.txtContents_code.MaxLength = 10
+        Me.txtContents_code.Name = "txtContents_code"
+        Me.txtContents_code.ReadOnly = True
+        Me.txtContents_code.Size = New System.Drawing.Size(144, 22)
+        Me.txtContents_code.TabIndex = 0
+        Me.txtContents_code.TabStop = False
+        Me.txtContents_code.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtContents_code, "コンテンツコードを入力して下さい")
+        '
+        'btnMoveLast
+        '
+        Me.btnMoveLast.BackColor = System.Drawing.Color.LightCyan
+        Me.btnMoveLast.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnMoveLast.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnMoveLast.Location = New System.Drawing.Point(128, 507)
+        Me.btnMoveLast.Name = "btnMoveLast"
+        Me.btnMoveLast.Size = New System.Drawing.Size(40, 34)
+        Me.btnMoveLast.TabIndex = 4
+        Me.btnMoveLast.Text = ">|"
+        Me.ToolTip1.SetToolTip(Me.btnMoveLast, "最後のデータに移動します")
+        '
+        'btnUp
+        '
+        Me.btnUp.BackColor = System.Drawing.Color.LightCyan
+        Me.btnUp.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnUp.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnUp.Location = New System.Drawing.Point(176, 507)
+        Me.btnUp.Name = "btnUp"
+        Me.btnUp.Size = New System.Drawing.Size(40, 34)
+        Me.btnUp.TabIndex = 5
+        Me.btnUp.Text = "↑"
+        Me.ToolTip1.SetToolTip(Me.btnUp, "表示順（SEQNO）をひとつ前にします")
+        '
+        'btnDown
+        '
+        Me.btnDown.BackColor = System.Drawing.Color.LightCyan
+        Me.btnDown.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnDown.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnDown.Location = New System.Drawing.Point(176, 541)
+        Me.btnDown.Name = "btnDown"
+        Me.btnDown.Size = New System.Drawing.Size(40, 34)
+        Me.btnDown.TabIndex = 6
+        Me.btnDown.Text = "↓"
+        Me.ToolTip1.SetToolTip(Me.btnDown, "表示順（SEQNO）をひとつ後にします")
+        '
+        'btn質問票編集
+        '
+        Me.btn質問票編集.BackColor = System.Drawing.Color.LightCyan
+        Me.btn質問票編集.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btn質問票編集.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn質問票編集.Location = New System.Drawing.Point(488, 152)
+        Me.btn質問票編集.Name = "btn質問票編集"
+        Me.btn質問票編集.Size = New System.Drawing.Size(80, 64)
+        Me.btn質問票編集.TabIndex = 11
+        Me.btn質問票編集.Text = "質問票編集"
+        Me.ToolTip1.SetToolTip(Me.btn質問票編集, "コンテンツ内容編集画面を呼び出します")
+        '
+        'txtDContents_name
+        '
+        Me.txtDContents_name.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtDContents_name.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtDContents_name.Location = New System.Drawing.Point(120, 40)
+        Me.txtDContents_name.MaxLength = 100
+        Me.txtDContents_name.Name = "txtDContents_name"
+        Me.txtDContents_name.Size = New System.Drawing.Size(368, 22)
+        Me.txtDContents_name.TabIndex = 0
+        Me.txtDContents_name.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtDContents_name, "ページ名称を入力して下さい")
+        '
+        'txtDUrl
+        '
+        Me.txtDUrl.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.txtDUrl.Location = New System.Drawing.Point(328, 80)
+        Me.txtDUrl.MaxLength = 1000
+        Me.txtDUrl.Name = "txtDUrl"
+        Me.txtDUrl.Size = New System.Drawing.Size(384, 22)
+        Me.txtDUrl.TabIndex = 2
+        Me.txtDUrl.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtDUrl, "ＵＲＬを入力して下さい")
+        '
+        'txtDNaiyo
+        '
+        Me.txtDNaiyo.ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.txtDNaiyo.Location = New System.Drawing.Point(104, 184)
+        Me.txtDNaiyo.MaxLength = 1000
+        Me.txtDNaiyo.Multiline = True
+        Me.txtDNaiyo.Name = "txtDNaiyo"
+        Me.txtDNaiyo.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.txtDNaiyo.Size = New System.Drawing.Size(216, 96)
+        Me.txtDNaiyo.TabIndex = 7
+        Me.txtDNaiyo.Text = ""
+        Me.ToolTip1.SetToolTip(Me.txtDNaiyo, "メモを入力して下さい")
+        '
+        'rdoReport
+        '
+        Me.rdoReport.Location = New System.Drawing.Point(120, 152)
+        Me.rdoReport.Name = "rdoReport"
+        Me.rdoReport.Size = New System.Drawing.Size(128, 24)
+        Me.rdoReport.TabIndex = 6
+        Me.rdoReport.Text = "レポート"
+        Me.ToolTip1.SetToolTip(Me.rdoReport, "レポートを選択します")
+        Me.rdoReport.Visible = False
+        '
+        'rdoShitsumonhyou
+        '
+        Me.rdoShitsumonhyou.Location = New System.Drawing.Point(120, 128)
+        Me.rdoShitsumonhyou.Name = "rdoShitsumonhyou"
+        Me.rdoShitsumonhyou.Size = New System.Drawing.Size(128, 24)
+        Me.rdoShitsumonhyou.TabIndex = 5
+        Me.rdoShitsumonhyou.Text = "質問票"
+        Me.ToolTip1.SetToolTip(Me.rdoShitsumonhyou, "質問票（アンケート）を選択します")
+        '
+        'rdoTest
+        '
+        Me.rdoTest.Location = New System.Drawing.Point(120, 104)
+        Me.rdoTest.Name = "rdoTest"
+        Me.rdoTest.Size = New System.Drawing.Size(128, 24)
+        Me.rdoTest.TabIndex = 4
+        Me.rdoTest.Text = "テスト"
+        Me.ToolTip1.SetToolTip(Me.rdoTest, "テストを選択します")
+        '
+        'rdoNormal
+        '
+        Me.rdoNormal.Checked = True
+        Me.rdoNormal.Location = New System.Drawing.Point(120, 80)
+        Me.rdoNormal.Name = "rdoNormal"
+        Me.rdoNormal.Size = New System.Drawing.Size(128, 24)
+        Me.rdoNormal.TabIndex = 1
+        Me.rdoNormal.TabStop = True
+        Me.rdoNormal.Text = "通常コンテンツ"
+        Me.ToolTip1.SetToolTip(Me.rdoNormal, "通常のコンテンツを選択します")
+        '
+        'btn確認表示
+        '
+        Me.btn確認表示.BackColor = System.Drawing.Color.LightCyan
+        Me.btn確認表示.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn確認表示.Location = New System.Drawing.Point(632, 104)
+        Me.btn確認表示.Name = "btn確認表示"
+        Me.btn確認表示.Size = New System.Drawing.Size(80, 24)
+        Me.btn確認表示.TabIndex = 3
+        Me.btn確認表示.Text = "確認表示"
+        Me.btn確認表示.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ToolTip1.SetToolTip(Me.btn確認表示, "入力されたＵＲＬを表示させます")
+        '
+        'btn成績管理
+        '
+        Me.btn成績管理.BackColor = System.Drawing.Color.LightCyan
+        Me.btn成績管理.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn成績管理.Location = New System.Drawing.Point(408, 216)
+        Me.btn成績管理.Name = "btn成績管理"
+        Me.btn成績管理.Size = New System.Drawing.Size(80, 64)
+        Me.btn成績管理.TabIndex = 10
+        Me.btn成績管理.Text = "成績管理"
+        Me.ToolTip1.SetToolTip(Me.btn成績管理, "成績管理画面を呼び出します")
+        '
+        'btn回答票管理
+        '
+        Me.btn回答票管理.BackColor = System.Drawing.Color.LightCyan
+        Me.btn回答票管理.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btn回答票管理.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn回答票管理.Location = New System.Drawing.Point(488, 216)
+        Me.btn回答票管理.Name = "btn回答票管理"
+        Me.btn回答票管理.Size = New System.Drawing.Size(80, 64)
+        Me.btn回答票管理.TabIndex = 12
+        Me.btn回答票管理.Text = "回答票管理"
+        Me.ToolTip1.SetToolTip(Me.btn回答票管理, "回答票管理画面を呼び出します")
+        '
+        'txtCopyright
+        '
+        Me.txtCopyright.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.txtCopyright.Location = New System.Drawing.Point(400, 24)
+        Me.txtCopyright.MaxLength = 100
+        Me.txtCopyright.Multiline = True
+        Me.txtCopyright.Name = "txtCopyright"
+        Me.txtCopyright.ReadOnly = True
+        Me.txtCopyright.Size = New System.Drawing.Size(256, 48)
+        Me.txtCopyright.TabIndex = 6
+        Me.txtCopyright.TabStop = False
+        Me.txtCopyright.Text = ""
+        '
+        'txtSeqno
+        '
+        Me.txtSeqno.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtSeqno.ImeMode = System.Windows.Forms.ImeMode.Disable
+        Me.txtSeqno.Location = New System.Drawing.Point(120, 16)
+        Me.txtSeqno.MaxLength = 10
+        Me.txtSeqno.Name = "txtSeqno"
+        Me.txtSeqno.ReadOnly = True
+        Me.txtSeqno.Size = New System.Drawing.Size(96, 22)
+        Me.txtSeqno.TabIndex = 0
+        Me.txtSeqno.TabStop = False
+        Me.txtSeqno.Text = ""
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Location = New System.Drawing.Point(0, 583)
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusBarPanel1, Me.StatusBarPanel2})
+        Me.StatusBar1.ShowPanels = True
+        Me.StatusBar1.Size = New System.Drawing.Size(888, 22)
+        Me.StatusBar1.SizingGrip = False
+        Me.StatusBar1.TabIndex = 151
+        '
+        'StatusBarPanel2
+        '
+        Me.StatusBarPanel2.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.StatusBarPanel2.Text = "yyyy/MM/dd hh:mm:ss"
+        Me.StatusBarPanel2.Width = 150
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Controls.Add(Me.TabPage2)
+        Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabControl1.Location = New System.Drawing.Point(8, 168)
+        Me.TabControl1.Multiline = True
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(872, 328)
+        Me.TabControl1.TabIndex = 0
+        '
+        'TabPage1
+        '
+        Me.TabPage1.AutoScroll = True
+        Me.TabPage1.Controls.Add(Me.grdResult)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 24)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Size = New System.Drawing.Size(864, 300)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "一覧"
+        '
+        'grdResult
+        '
+        Me.grdResult.AlternatingBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.grdResult.CaptionVisible = False
+        Me.grdResult.DataMember = "tbl_contents_detail"
+        Me.grdResult.DataSource = Me.dsnayutadb1
+        Me.grdResult.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grdResult.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdResult.Location = New System.Drawing.Point(0, 0)
+        Me.grdResult.Name = "grdResult"
+        Me.grdResult.PreferredColumnWidth = 100
+        Me.grdResult.ReadOnly = True
+        Me.grdResult.Size = New System.Drawing.Size(864, 300)
+        Me.grdResult.TabIndex = 31
+        Me.grdResult.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        Me.grdResult.TabStop = False
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.AlternatingBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.DataGridTableStyle1.DataGrid = Me.grdResult
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn1, Me.DataGridTextBoxColumn2, Me.DataGridTextBoxColumn3, Me.DataGridTextBoxColumn4, Me.DataGridTextBoxColumn5, Me.DataGridTextBoxColumn6})
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.MappingName = "tbl_contents_detail"
+        '
+        'DataGridTextBoxColumn1
+        '
+        Me.DataGridTextBoxColumn1.Format = ""
+        Me.DataGridTextBoxColumn1.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn1.HeaderText = "コンテンツコード"
+        Me.DataGridTextBoxColumn1.MappingName = "contents_code"
+        Me.DataGridTextBoxColumn1.NullText = ""
+        Me.DataGridTextBoxColumn1.Width = 75
+        '
+        'DataGridTextBoxColumn2
+        '
+        Me.DataGridTextBoxColumn2.Format = ""
+        Me.DataGridTextBoxColumn2.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn2.HeaderText = "ＳＥＱＮＯ"
+        Me.DataGridTextBoxColumn2.MappingName = "seqno"
+        Me.DataGridTextBoxColumn2.NullText = ""
+        Me.DataGridTextBoxColumn2.Width = 75
+        '
+        'DataGridTextBoxColumn3
+        '
+        Me.DataGridTextBoxColumn3.Format = ""
+        Me.DataGridTextBoxColumn3.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn3.HeaderText = "コンテンツ名"
+        Me.DataGridTextBoxColumn3.MappingName = "contents_name"
+        Me.DataGridTextBoxColumn3.NullText = ""
+        Me.DataGridTextBoxColumn3.Width = 200
+        '
+        'DataGridTextBoxColumn4
+        '
+        Me.DataGridTextBoxColumn4.Format = ""
+        Me.DataGridTextBoxColumn4.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn4.HeaderText = "メモ"
+        Me.DataGridTextBoxColumn4.MappingName = "naiyo"
+        Me.DataGridTextBoxColumn4.NullText = ""
+        Me.DataGridTextBoxColumn4.Width = 200
+        '
+        'DataGridTextBoxColumn5
+        '
+        Me.DataGridTextBoxColumn5.Format = ""
+        Me.DataGridTextBoxColumn5.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn5.HeaderText = "ＵＲＬ"
+        Me.DataGridTextBoxColumn5.MappingName = "url"
+        Me.DataGridTextBoxColumn5.NullText = ""
+        Me.DataGridTextBoxColumn5.Width = 200
+        '
+        'DataGridTextBoxColumn6
+        '
+        Me.DataGridTextBoxColumn6.Format = ""
+        Me.DataGridTextBoxColumn6.FormatInfo = Nothing
+        Me.DataGridTextBoxColumn6.HeaderText = "種類"
+        Me.DataGridTextBoxColumn6.MappingName = "syurui"
+        Me.DataGridTextBoxColumn6.NullText = ""
+        Me.DataGridTextBoxColumn6.Width = 75
+        '
+        'TabPage2
+        '
+        Me.TabPage2.AutoScroll = True
+        Me.TabPage2.Controls.Add(Me.btn成績管理)
+        Me.TabPage2.Controls.Add(Me.btn回答票管理)
+        Me.TabPage2.Controls.Add(Me.btn確認表示)
+        Me.TabPage2.Controls.Add(Me.lblUrl)
+        Me.TabPage2.Controls.Add(Me.txtDUrl)
+        Me.TabPage2.Controls.Add(Me.Label11)
+        Me.TabPage2.Controls.Add(Me.rdoReport)
+        Me.TabPage2.Controls.Add(Me.rdoShitsumonhyou)
+        Me.TabPage2.Controls.Add(Me.rdoTest)
+        Me.TabPage2.Controls.Add(Me.rdoNormal)
+        Me.TabPage2.Controls.Add(Me.txtDContents_name)
+        Me.TabPage2.Controls.Add(Me.Label3)
+        Me.TabPage2.Controls.Add(Me.btn質問票編集)
+        Me.TabPage2.Controls.Add(Me.btn問題編集)
+        Me.TabPage2.Controls.Add(Me.txtTourokusya_name)
+        Me.TabPage2.Controls.Add(Me.Label25)
+        Me.TabPage2.Controls.Add(Me.txtKoushinsya_name)
+        Me.TabPage2.Controls.Add(Me.txtKoushinsya_code)
+        Me.TabPage2.Controls.Add(Me.txtKoushin_nichiji)
+        Me.TabPage2.Controls.Add(Me.txtTourokusya_code)
+        Me.TabPage2.Controls.Add(Me.txtTouroku_Nichiji)
+        Me.TabPage2.Controls.Add(Me.Label16)
+        Me.TabPage2.Controls.Add(Me.Label15)
+        Me.TabPage2.Controls.Add(Me.Label14)
+        Me.TabPage2.Controls.Add(Me.Label13)
+        Me.TabPage2.Controls.Add(Me.Label12)
+        Me.TabPage2.Controls.Add(Me.btn登録)
+        Me.TabPage2.Controls.Add(Me.txtSeqno)
+        Me.TabPage2.Controls.Add(Me.Label1)
+        Me.TabPage2.Controls.Add(Me.txtDNaiyo)
+        Me.TabPage2.Controls.Add(Me.Label18)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 24)
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Size = New System.Drawing.Size(864, 300)
+        Me.TabPage2.TabIndex = 1
+        Me.TabPage2.Text = "明細"
+        Me.TabPage2.Visible = False
+        '
+        'lblUrl
+        '
+        Me.lblUrl.Location = New System.Drawing.Point(264, 80)
+        Me.lblUrl.Name = "lblUrl"
+        Me.lblUrl.Size = New System.Drawing.Size(56, 16)
+        Me.lblUrl.TabIndex = 99
+        Me.lblUrl.Text = "ＵＲＬ"
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(8, 80)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(104, 16)
+        Me.Label11.TabIndex = 97
+        Me.Label11.Text = "種類"
+        '
+        'Label3
+        '
+        Me.Label3.ForeColor = System.Drawing.Color.Blue
+        Me.Label3.Location = New System.Drawing.Point(8, 40)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(104, 16)
+        Me.Label3.TabIndex = 92
+        Me.Label3.Text = "ページ名称"
+        '
+        'txtTourokusya_name
+        '
+        Me.txtTourokusya_name.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtTourokusya_name.Location = New System.Drawing.Point(704, 192)
+        Me.txtTourokusya_name.MaxLength = 50
+        Me.txtTourokusya_name.Name = "txtTourokusya_name"
+        Me.txtTourokusya_name.ReadOnly = True
+        Me.txtTourokusya_name.Size = New System.Drawing.Size(152, 22)
+        Me.txtTourokusya_name.TabIndex = 83
+        Me.txtTourokusya_name.TabStop = False
+        Me.txtTourokusya_name.Text = ""
+        Me.txtTourokusya_name.Visible = False
+        '
+        'Label25
+        '
+        Me.Label25.Location = New System.Drawing.Point(600, 192)
+        Me.Label25.Name = "Label25"
+        Me.Label25.Size = New System.Drawing.Size(96, 16)
+        Me.Label25.TabIndex = 76
+        Me.Label25.Text = "登録者名"
+        Me.Label25.Visible = False
+        '
+        'txtKoushinsya_name
+        '
+        Me.txtKoushinsya_name.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtKoushinsya_name.Location = New System.Drawing.Point(704, 264)
+        Me.txtKoushinsya_name.MaxLength = 50
+        Me.txtKoushinsya_name.Name = "txtKoushinsya_name"
+        Me.txtKoushinsya_name.ReadOnly = True
+        Me.txtKoushinsya_name.Size = New System.Drawing.Size(152, 22)
+        Me.txtKoushinsya_name.TabIndex = 49
+        Me.txtKoushinsya_name.TabStop = False
+        Me.txtKoushinsya_name.Text = ""
+        Me.txtKoushinsya_name.Visible = False
+        '
+        'txtKoushinsya_code
+        '
+        Me.txtKoushinsya_code.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtKoushinsya_code.Location = New System.Drawing.Point(704, 240)
+        Me.txtKoushinsya_code.MaxLength = 50
+        Me.txtKoushinsya_code.Name = "txtKoushinsya_code"
+        Me.txtKoushinsya_code.ReadOnly = True
+        Me.txtKoushinsya_code.Size = New System.Drawing.Size(152, 22)
+        Me.txtKoushinsya_code.TabIndex = 48
+        Me.txtKoushinsya_code.TabStop = False
+        Me.txtKoushinsya_code.Text = ""
+        Me.txtKoushinsya_code.Visible = False
+        '
+        'txtKoushin_nichiji
+        '
+        Me.txtKoushin_nichiji.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtKoushin_nichiji.Location = New System.Drawing.Point(704, 216)
+        Me.txtKoushin_nichiji.MaxLength = 50
+        Me.txtKoushin_nichiji.Name = "txtKoushin_nichiji"
+        Me.txtKoushin_nichiji.ReadOnly = True
+        Me.txtKoushin_nichiji.Size = New System.Drawing.Size(152, 22)
+        Me.txtKoushin_nichiji.TabIndex = 47
+        Me.txtKoushin_nichiji.TabStop = False
+        Me.txtKoushin_nichiji.Text = ""
+        Me.txtKoushin_nichiji.Visible = False
+        '
+        'txtTourokusya_code
+        '
+        Me.txtTourokusya_code.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtTourokusya_code.Location = New System.Drawing.Point(704, 168)
+        Me.txtTourokusya_code.MaxLength = 50
+        Me.txtTourokusya_code.Name = "txtTourokusya_code"
+        Me.txtTourokusya_code.ReadOnly = True
+        Me.txtTourokusya_code.Size = New System.Drawing.Size(152, 22)
+        Me.txtTourokusya_code.TabIndex = 46
+        Me.txtTourokusya_code.TabStop = False
+        Me.txtTourokusya_code.Text = ""
+        Me.txtTourokusya_code.Visible = False
+        '
+        'txtTouroku_Nichiji
+        '
+        Me.txtTouroku_Nichiji.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txtTouroku_Nichiji.Location = New System.Drawing.Point(704, 144)
+        Me.txtTouroku_Nichiji.MaxLength = 50
+        Me.txtTouroku_Nichiji.Name = "txtTouroku_Nichiji"
+        Me.txtTouroku_Nichiji.ReadOnly = True
+        Me.txtTouroku_Nichiji.Size = New System.Drawing.Size(152, 22)
+        Me.txtTouroku_Nichiji.TabIndex = 45
+        Me.txtTouroku_Nichiji.TabStop = False
+        Me.txtTouroku_Nichiji.Text = ""
+        Me.txtTouroku_Nichiji.Visible = False
+        '
+        'Label16
+        '
+        Me.Label16.Location = New System.Drawing.Point(600, 264)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(96, 16)
+        Me.Label16.TabIndex = 44
+        Me.Label16.Text = "更新者名"
+        Me.Label16.Visible = False
+        '
+        'Label15
+        '
+        Me.Label15.Location = New System.Drawing.Point(600, 240)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(96, 16)
+        Me.Label15.TabIndex = 43
+        Me.Label15.Text = "更新者コード"
+        Me.Label15.Visible = False
+        '
+        'Label14
+        '
+        Me.Label14.Location = New System.Drawing.Point(600, 216)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(96, 16)
+        Me.Label14.TabIndex = 42
+        Me.Label14.Text = "更新日時"
+        Me.Label14.Visible = False
+        '
+        'Label13
+        '
+        Me.Label13.Location = New System.Drawing.Point(600, 168)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(96, 16)
+        Me.Label13.TabIndex = 41
+        Me.Label13.Text = "登録者コード"
+        Me.Label13.Visible = False
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(600, 144)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(96, 16)
+        Me.Label12.TabIndex = 40
+        Me.Label12.Text = "登録日時"
+        Me.Label12.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 16)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(104, 16)
+        Me.Label1.TabIndex = 90
+        Me.Label1.Text = "SEQNO"
+        '
+        'Label18
+        '
+        Me.Label18.Location = New System.Drawing.Point(8, 184)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(88, 16)
+        Me.Label18.TabIndex = 90
+        Me.Label18.Text = "メモ"
+        '
+        'TabPage3
+        '
+        Me.TabPage3.Controls.Add(Me.AxWebBrowser1)
+        Me.TabPage3.Location = New System.Drawing.Point(4, 21)
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.Size = New System.Drawing.Size(864, 303)
+        Me.TabPage3.TabIndex = 2
+        Me.TabPage3.Text = "テスト表示"
+        '
+        'AxWebBrowser1
+        '
+        Me.AxWebBrowser1.ContainingControl = Me
+        Me.AxWebBrowser1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.AxWebBrowser1.Enabled = True
+        Me.AxWebBrowser1.Location = New System.Drawing.Point(0, 0)
+        Me.AxWebBrowser1.OcxState = CType(resources.GetObject("AxWebBrowser1.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.AxWebBrowser1.Size = New System.Drawing.Size(864, 303)
+        Me.AxWebBrowser1.TabIndex = 0
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(296, 72)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(104, 16)
+        Me.Label7.TabIndex = 88
+        Me.Label7.Text = "メモ"
+        '
+        'Label9
+        '
+        Me.Label9.Location = New System.Drawing.Point(296, 24)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(104, 16)
+        Me.Label9.TabIndex = 64
+        Me.Label9.Text = "著作権情報"
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(16, 120)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(104, 16)
+        Me.Label6.TabIndex = 62
+        Me.Label6.Text = "カテゴリ３"
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(16, 96)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(104, 16)
+        Me.Label4.TabIndex = 61
+        Me.Label4.Text = "カテゴリ２"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(16, 72)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(104, 16)
+        Me.Label2.TabIndex = 60
+        Me.Label2.Text = "カテゴリ１"
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(16, 48)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(104, 16)
+        Me.Label8.TabIndex = 29
+        Me.Label8.Text = "コンテンツ名"
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(16, 24)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(104, 16)
+        Me.Label5.TabIndex = 26
+        Me.Label5.Text = "コンテンツコード"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.txtContents_name)
+        Me.GroupBox1.Controls.Add(Me.Label8)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.txtContents_code)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txtCategory2)
+        Me.GroupBox1.Controls.Add(Me.txtCategory1)
+        Me.GroupBox1.Controls.Add(Me.Label6)
+        Me.GroupBox1.Controls.Add(Me.txtCategory3)
+        Me.GroupBox1.Controls.Add(Me.Label9)
+        Me.GroupBox1.Controls.Add(Me.txtCopyright)
+        Me.GroupBox1.Controls.Add(Me.txtNaiyo)
+        Me.GroupBox1.Controls.Add(Me.Label7)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 4)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(872, 152)
+        Me.GroupBox1.TabIndex = 140
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "コンテンツヘッダ情報"
+        '
+        'lblDataCount
+        '
+        Me.lblDataCount.BackColor = System.Drawing.SystemColors.Window
+        Me.lblDataCount.Location = New System.Drawing.Point(8, 539)
+        Me.lblDataCount.Name = "lblDataCount"
+        Me.lblDataCount.Size = New System.Drawing.Size(160, 32)
+        Me.lblDataCount.TabIndex = 152
+        Me.lblDataCount.Text = "0 / 0"
+        Me.lblDataCount.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'ErrorProvider1
+        '
+        Me.ErrorProvider1.ContainerControl = Me
+        '
+        'frmContentsEditorDetail
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(7, 15)
+        Me.ClientSize = New System.Drawing.Size(888, 605)
+        Me.Controls.Add(Me.btnDown)
+        Me.Controls.Add(Me.btnUp)
+        Me.Controls.Add(Me.btnMoveFirst)
+        Me.Controls.Add(Me.btnMoveNext)
+        Me.Controls.Add(Me.btnMoveLast)
+        Me.Controls.Add(Me.btnMovePrev)
+        Me.Controls.Add(Me.btn戻る)
+        Me.Controls.Add(Me.btn削除)
+        Me.Controls.Add(Me.btnImport)
+        Me.Controls.Add(Me.btn新規追加)
+        Me.Controls.Add(Me.btn選択)
+        Me.Controls.Add(Me.btnクリア)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.TabControl1)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.lblDataCount)
+        Me.Controls.Add(Me.btnOutput)
+        Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Name = "frmContentsEditorDetail"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "コンテンツ内容編集"
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dsnayutadb1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabControl1.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        CType(Me.grdResult, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabPage2.ResumeLayout(False)
+        Me.TabPage3.ResumeLayout(False)
+        CType(Me.AxWebBrowser1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+End Class
