@@ -3,7 +3,7 @@ Imports System
 Public Class ClassOutputFile
 
     Public Sub OutputFile(ByVal frm As System.Windows.Forms.Form, _
-                          ByVal DataSet_Table, _
+                          ByVal DataSet_Table As Object, _
                           ByVal DefaultFileName As String, _
                           ByVal sb As System.Windows.Forms.StatusBar, _
                           Optional ByVal FileKind As String = "all")
@@ -84,7 +84,7 @@ Public Class ClassOutputFile
 #Region "エクセルへの出力"
 
     Private Sub OutputXLS(ByVal FullPathFileName As String, _
-                          ByVal DataSet_Table, _
+                          ByVal DataSet_Table As Object, _
                           ByVal sb As System.Windows.Forms.StatusBar)
 
         Dim wb, ws, app
@@ -193,7 +193,7 @@ Public Class ClassOutputFile
 #Region "ＣＳＶへの出力"
 
     Private Sub OutputCSV(ByVal FullPathFileName As String, _
-                          ByVal DataSet_Table, _
+                          ByVal DataSet_Table As Object, _
                           ByVal sb As System.Windows.Forms.StatusBar)
 
         ' Code page 932 is Shift_JIS. The writer is opened before the Try, so a failure to open

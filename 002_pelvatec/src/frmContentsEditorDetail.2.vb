@@ -41,7 +41,7 @@ Partial Public Class frmContentsEditorDetail
 
         ' The handler is called directly because setting the index to the row that is already
         ' current may not raise CurrentCellChanged, and the details would otherwise stay blank.
-        grdResult.CurrentRowIndex = 0
+        BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Position = 0
         grdResult_CurrentCellChanged(sender, e)
 
         StatusBar1.Panels(0).Text = ""

@@ -272,6 +272,7 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 ' Parameters are cleared before each new statement because the previous command's
                 ' @tablename is still attached.
                 DbAccess.Command.CommandText = "DROP table tbl_bbs;"
@@ -280,6 +281,7 @@ Public Class frmDBMSConfig
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -321,12 +323,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_bbsmail;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -362,12 +366,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_contents_detail;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -404,12 +410,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_contents_header;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -447,12 +455,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_question;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -496,12 +506,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_shitsumonhyou;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -537,12 +549,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_kaitouhyou;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -580,12 +594,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_seiseki;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -622,12 +638,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_tantousya;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -671,12 +689,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_user;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
@@ -722,12 +742,14 @@ Public Class frmDBMSConfig
             DbAccess.DataReader = DbAccess.Command.ExecuteReader()
             '取得できた場合
             If DbAccess.DataReader.Read = True Then
+                DbAccess.DataReader.Close()
                 DbAccess.Command.CommandText = "DROP table tbl_admin;"
                 'コマンドのクリア
                 DbAccess.Command.Parameters.Clear()
                 'ＳＱＬの発行
                 DbAccess.Command.ExecuteNonQuery()
             End If
+            DbAccess.DataReader.Close()
 
             'コマンドのクリア
             sqlText = ""
