@@ -106,6 +106,7 @@ Public Class PelvatecTests
 
     <Fact>
     Public Sub TableScreenAddsChangesAndDeletesRows()
+        Db.Exec("DELETE FROM tbl_tantousya")
         Using frm = Shown(New frmTantousya)
             Dim dt = CType(frm.grdResult.DataSource, DataTable)
             dt.Rows.Add("T9", "担当 九")

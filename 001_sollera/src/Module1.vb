@@ -376,7 +376,7 @@ Module Module1
                 ' several matches the value returned is not fixed. SelectItemName is also the
                 ' reader field name, so it must be a bare column name that the result column will
                 ' carry.
-                GetTableItem = objDB.DataReader(SelectItemName)
+                GetTableItem = objDB.DataReader(SelectItemName) & ""
             Else
                 'データが存在しない場合は、空白とする
             End If

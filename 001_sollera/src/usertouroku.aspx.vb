@@ -107,7 +107,7 @@ Public Class usertouroku
         DataBaseAccess.Command.Parameters.Add("@yomigana", NpgsqlDbType.Varchar).Value = txtYomigana.Text
         DataBaseAccess.Command.Parameters.Add("@password", NpgsqlDbType.Varchar).Value = txtPassword.Text
         DataBaseAccess.Command.Parameters.Add("@mail1", NpgsqlDbType.Varchar).Value = txtMail1.Text
-        DataBaseAccess.Command.Parameters.Add("@WriteDateTime", NpgsqlDbType.Varchar).Value = Format(Now, "yyyy/MM/dd HH:mm.dd.fff")
+        DataBaseAccess.Command.Parameters.Add("@WriteDateTime", NpgsqlDbType.Varchar).Value = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
         Try
             DataBaseAccess.Connection.Open()
             DataBaseAccess.Command.Transaction = DataBaseAccess.Connection.BeginTransaction()
