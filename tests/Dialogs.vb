@@ -37,6 +37,13 @@ Public Class Dialogs
         Return mine
     End Function
 
+    ' Shows frm as a window the test then drives.
+    Public Shared Function Shown(Of T As Form)(ByVal frm As T) As T
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
     Private Shared Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If seen.Contains(f) OrElse Not f.Visible Then Continue For

@@ -11,18 +11,12 @@ Public Class PelvatecTests
         Db.Ensure()
     End Sub
 
-    Private Function Shown(Of T As Form)(ByVal frm As T) As T
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
     <Fact>
     Public Sub DbmsCreatesElevenTablesAndRecreatesThemOnYes()
         Assert.Equal(11L, Db.Scalar("SELECT count(*) FROM pg_tables WHERE schemaname = 'public'"))
         Db.Exec("INSERT INTO tbl_admin (kanrisya_code) VALUES (@p0)", "A1")
 
-        Using frm = Shown(New frmDBMSConfig)
+        Using frm = Dialogs.Shown(New frmDBMSConfig)
             Dim msgs = Dialogs.Run(Sub() frm.btnCreateDB.PerformClick(), DialogResult.Yes)
             Assert.StartsWith("ＤＢ作成済|", msgs(0))
             Assert.Equal("テーブル作成完了|テーブルを再作成しました。", msgs(1))
@@ -33,7 +27,7 @@ Public Class PelvatecTests
 
     <Fact>
     Public Sub DbmsChecksFieldsAndConnection()
-        Using frm = Shown(New frmDBMSConfig)
+        Using frm = Dialogs.Shown(New frmDBMSConfig)
             Assert.Equal("ＤＢ接続成功|データベースとの接続が成功しました。", Dialogs.Run(Sub() frm.btnConnectionTest.PerformClick())(0))
 
             frm.txtPassWord.Text = "wrong"
@@ -49,7 +43,7 @@ Public Class PelvatecTests
     Public Sub DbmsSavesConfigAndVacuums()
         Dim before = IO.File.ReadAllText("config.xml")
         Try
-            Using frm = Shown(New frmDBMSConfig)
+            Using frm = Dialogs.Shown(New frmDBMSConfig)
                 frm.txtDataSource.Text = "127.0.0.1"
                 Assert.Equal("設定保存完了|設定ファイルに保存しました。", Dialogs.Run(Sub() frm.btnSave.PerformClick())(0))
                 Assert.Contains("<Server>127.0.0.1</Server>", IO.File.ReadAllText("config.xml"))
@@ -64,21 +58,21 @@ Public Class PelvatecTests
 
     <Fact>
     Public Sub MenuEnablesDataButtonsOnlyWhenTheDatabaseAnswers()
-        Using menu = Shown(New frmMenu)
+        Using menu = Dialogs.Shown(New frmMenu)
             Assert.True(menu.btnContentsEditor.Enabled)
             Assert.False(menu.btnTbl_admin.Enabled)
         End Using
         Dim good = Password
         Password = "wrong"
         Try
-            Using menu = Shown(New frmMenu)
+            Using menu = Dialogs.Shown(New frmMenu)
                 Assert.False(menu.btnContentsEditor.Enabled)
                 Assert.False(menu.btnSeisekiKanri.Enabled)
                 Assert.True(menu.btnDBMSConfig.Enabled)
             End Using
         Finally
             Password = good
-            Using menu = Shown(New frmMenu)
+            Using menu = Dialogs.Shown(New frmMenu)
             End Using
         End Try
     End Sub
@@ -87,7 +81,7 @@ Public Class PelvatecTests
     Public Sub MenuOpensEveryScreen()
         Dim opened As New List(Of String)
         Dim version As String = ""
-        Using menu = Shown(New frmMenu)
+        Using menu = Dialogs.Shown(New frmMenu)
             For Each b In New Button() {menu.btnDBMSConfig, menu.btnContentsEditor, menu.btnTbl_tantousya, menu.btnTbl_user,
                                         menu.btnTbl_bbs, menu.btnTbl_bbsmail, menu.btnKaitouhyouEditor, menu.btnSeisekiKanri, menu.btnVersionInformation}
                 Dialogs.RunWith(Sub() b.PerformClick(),
@@ -107,7 +101,7 @@ Public Class PelvatecTests
     <Fact>
     Public Sub TableScreenAddsChangesAndDeletesRows()
         Db.Exec("DELETE FROM tbl_tantousya")
-        Using frm = Shown(New frmTantousya)
+        Using frm = Dialogs.Shown(New frmTantousya)
             Dim dt = CType(frm.grdResult.DataSource, DataTable)
             dt.Rows.Add("T9", "担当 九")
             Dialogs.Run(Sub() frm.btn登録更新.PerformClick())
@@ -136,7 +130,7 @@ Public Class PelvatecTests
         Dim frm As New frmShitsumonhyou
         frm.txtContents_code.Text = "C1"
         frm.txtSeqno.Text = "2"
-        Using Shown(frm)
+        Using Dialogs.Shown(frm)
             Dim dt = CType(frm.grdResult.DataSource, DataTable)
             Assert.Equal(1, dt.Rows.Count)
             Assert.Equal("二", dt.Rows(0)("shitsumon_naiyou"))
@@ -156,7 +150,7 @@ Public Class PelvatecTests
         Db.Exec("DELETE FROM tbl_contents_detail")
         Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('H2', 1, '一', '通常')")
         Dim code As String = ""
-        Using frm = Shown(New frmContentsEditorHeader)
+        Using frm = Dialogs.Shown(New frmContentsEditorHeader)
             Dialogs.RunWith(Sub() frm.btn検索.PerformClick(),
                             Sub(f)
                                 Dim k = CType(f, frmContentsKensaku)

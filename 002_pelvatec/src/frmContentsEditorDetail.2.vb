@@ -33,7 +33,7 @@ Partial Public Class frmContentsEditorDetail
             ' SQl文の設定
             da.DataAdapter.SelectCommand.CommandText = strSQL
             ' データを取得する
-            da.DataAdapter.Fill(dsnayutadb1, "tbl_contents_detail")
+            GridUpdate(grdResult, dsnayutadb1, "tbl_contents_detail", Sub() da.DataAdapter.Fill(dsnayutadb1, "tbl_contents_detail"))
 
         Catch ex As Exception
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & CStr(Err.Number) & ":" & Err.Description, vbOKOnly + vbExclamation, "エラー発生")
@@ -68,7 +68,7 @@ Partial Public Class frmContentsEditorDetail
         FormatNumber(BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Count, 0)
 
         ' データがひとつもなかったときは処理を抜ける
-        If grdResult.CurrentRowIndex < 0 Then Exit Sub
+        If BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Position < 0 Then Exit Sub
         ' The wait cursor is set only after the empty-data exit, so that exit never leaves it
         ' showing.
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -372,7 +372,7 @@ Partial Public Class frmContentsEditorDetail
         Try
             ' The update time is stored as text in this fixed format, because the column parameter
             ' is bound as Varchar.
-            Dim strUpdate As String = Format(Now, "yyyy/MM/dd hh:mm:ss.fff")
+            Dim strUpdate As String = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
 
             ' トランザクション開始
             da.Connection.Open()
@@ -592,7 +592,7 @@ Partial Public Class frmContentsEditorDetail
             ' The key comes from the detail text boxes, not from row_select. It matches the
             ' selected row only because CurrentCellChanged filled those boxes from it.
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
             da.Command.ExecuteNonQuery()
 
             strSQL = ""
@@ -602,7 +602,7 @@ Partial Public Class frmContentsEditorDetail
             da.Command.CommandText = strSQL
             da.Command.Parameters.Clear()
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
             da.Command.ExecuteNonQuery()
 
             strSQL = ""
@@ -612,7 +612,7 @@ Partial Public Class frmContentsEditorDetail
             da.Command.CommandText = strSQL
             da.Command.Parameters.Clear()
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
             da.Command.ExecuteNonQuery()
 
             ' SQL実行後に、画面の行を削除する

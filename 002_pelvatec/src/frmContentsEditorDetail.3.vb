@@ -29,7 +29,7 @@ Partial Public Class frmContentsEditorDetail
     End Sub
 
 
-    Private Sub btn確認表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn確認表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn確認表示.Click
         ' An empty or malformed URL is ignored without a message here, unlike in registration.
         If Me.txtDUrl.Text = "" Then Exit Sub
         If mdlPelvatec.IsValidUrl(txtDUrl.Text) = False Then
@@ -86,7 +86,7 @@ Partial Public Class frmContentsEditorDetail
             ' One timestamp string serves as both the registration time and the update time on
             ' insert, and as the update time on update. It is stored as text because the
             ' parameters below are Varchar.
-            strNow = Format(Now(), "yyyy/MM/dd hh:mm:ss.fff")
+            strNow = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
             strSyurui = ""
             lngSeqno = 1
@@ -131,6 +131,7 @@ Partial Public Class frmContentsEditorDetail
                 Else
                     lngSeqno = 1
                 End If
+                db.DataReader.Close()
 
                 strSql = ""
                 strSql = strSql & "INSERT INTO tbl_contents_detail "
@@ -204,7 +205,7 @@ Partial Public Class frmContentsEditorDetail
                 Row.koushin_nichiji = strNow
                 Row.koushinsya_code = ""
                 Row.koushinsya_name = ""
-                Me.dsnayutadb1.tbl_contents_detail.Rows.Add(Row)
+                GridUpdate(grdResult, dsnayutadb1, "tbl_contents_detail", Sub() Me.dsnayutadb1.tbl_contents_detail.Rows.Add(Row))
 
                 ' Filling the sequence number makes the next press of the register button take the
                 ' update branch instead of inserting a second page.
@@ -254,7 +255,7 @@ Partial Public Class frmContentsEditorDetail
                 db.Command.Parameters.Clear()
 
                 db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                db.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
+                db.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
                 db.Command.Parameters.Add("@contents_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Me.txtDContents_name.Text
                 db.Command.Parameters.Add("@url", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Me.txtDUrl.Text
                 db.Command.Parameters.Add("@syurui", NpgsqlTypes.NpgsqlDbType.Varchar).Value = strSyurui
@@ -351,7 +352,7 @@ Partial Public Class frmContentsEditorDetail
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub btn成績管理_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn成績管理_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn成績管理.Click
         Dim frm As New frmSeiseki2()
 
         'MouseシンボルをHour Glass Iconに。
@@ -393,7 +394,7 @@ Partial Public Class frmContentsEditorDetail
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub btn回答票管理_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn回答票管理_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn回答票管理.Click
         Dim frm As New frmKaitouhyou2()
 
         'MouseシンボルをHour Glass Iconに。

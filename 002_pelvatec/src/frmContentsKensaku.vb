@@ -84,7 +84,7 @@ Public Class frmContentsKensaku
             acsDataAccess.DataAdapter.SelectCommand.CommandText = strSql
             ' The table name must stay "tbl_contents_header", the same as the grid's DataMember
             ' and the table style's MappingName, or the grid shows nothing.
-            acsDataAccess.DataAdapter.Fill(DsNayutadb1, "tbl_contents_header")
+            GridUpdate(grdResult, DsNayutadb1, "tbl_contents_header", Sub() acsDataAccess.DataAdapter.Fill(DsNayutadb1, "tbl_contents_header"))
         Catch ex As Exception
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & _
                 Err.Number & ":" & Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "エラー発生")

@@ -33,7 +33,7 @@ Partial Public Class frmMondaiEditor
         ' The query uses only the contents code and seqno boxes, so they must be filled before the
         ' form loads.
         dba.DataAdapter.SelectCommand.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Trim(txtContents_code.Text)
-        dba.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Trim(txtSeqno.Text)
+        dba.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Trim(txtSeqno.Text)
 
         ' Rows are sorted by question number and then by sub-sequence, so grid index order matches
         ' that key order and the step buttons walk it.
@@ -45,7 +45,7 @@ Partial Public Class frmMondaiEditor
             dba.DataAdapter.SelectCommand.CommandText = sqlWhere
 
             ' データ取得
-            dba.DataAdapter.Fill(dsnayutadb1, "tbl_question")
+            GridUpdate(grdResult, dsnayutadb1, "tbl_question", Sub() dba.DataAdapter.Fill(dsnayutadb1, "tbl_question"))
 
         Catch exp As Exception
 
@@ -56,7 +56,7 @@ Partial Public Class frmMondaiEditor
         End Try
 
         ' 先頭行の項目をセットする
-        grdResult.CurrentRowIndex = 0
+        Me.BindingContext(dsnayutadb1, "tbl_question").Position = 0
 
         ' 明細項目にデータをセットする
         grdResult_CurrentCellChanged(sender, e)
@@ -93,7 +93,7 @@ Partial Public Class frmMondaiEditor
         lblDataCount.Text = FormatNumber(Me.BindingContext(dsnayutadb1, "tbl_question").Position + 1, 0, TriState.True, TriState.True, TriState.True) & " / " & FormatNumber(Me.BindingContext(dsnayutadb1, "tbl_question").Count, 0, TriState.True, TriState.True, TriState.True)
 
         ' 行が選択されていない場合は処理を終了する
-        If grdResult.CurrentRowIndex < 0 Then
+        If Me.BindingContext(dsnayutadb1, "tbl_question").Position < 0 Then
             ' With no current row the detail stays cleared, but the count label has already been
             ' updated.
             Exit Sub
@@ -338,9 +338,9 @@ Partial Public Class frmMondaiEditor
             ' The list is cleared first so that only these four parameters are bound.
             dba.Command.Parameters.Clear()
             dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
-            dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
-            dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_seqno.Text
+            dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+            dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
+            dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_seqno.Text
             ' The affected-row count is not checked: if no row matches these four keys, the
             ' DataSet row is still removed and the transaction still commits.
             dba.Command.ExecuteNonQuery()

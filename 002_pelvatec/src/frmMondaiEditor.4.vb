@@ -144,6 +144,7 @@ Partial Public Class frmMondaiEditor
                 txtMondai_seqno.Select()
                 txtMondai_seqno.SelectAll()
                 ErrorProvider1.SetError(txtMondai_seqno, "入力されたレコードは既に登録されています。")
+                Exit Sub
             End If
         End If
         ' The wait cursor and status text are set only after all input checks have passed.
@@ -156,7 +157,7 @@ Partial Public Class frmMondaiEditor
             ' One timestamp is taken per save. It goes to the database, the dataset row and the
             ' text boxes, so all three show the same value. It is sent as a Varchar parameter, so
             ' the column receives this formatted text.
-            Dim udate As String = Format(Now, "yyyy/MM/dd hh:mm:ss.fff")
+            Dim udate As String = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
 
             ' The transaction is begun before either statement, so the single INSERT or UPDATE is
             ' committed or rolled back as one unit.
@@ -228,9 +229,9 @@ Partial Public Class frmMondaiEditor
                 ' Numeric columns receive the raw text. Only question number, question seqno and
                 ' score were checked as numeric above. Contents code and seqno come from the
                 ' form's own fields and are not checked here.
-                dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
-                dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
-                dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_seqno.Text
+                dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+                dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
+                dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_seqno.Text
                 dba.Command.Parameters.Add("@mondai_title", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMondai_title.Text
                 dba.Command.Parameters.Add("@mondaibun", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMondaibun.Text
                 dba.Command.Parameters.Add("@seikai", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtSeikai.Text
@@ -238,7 +239,7 @@ Partial Public Class frmMondaiEditor
                 dba.Command.Parameters.Add("@dummy2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy2.Text
                 dba.Command.Parameters.Add("@dummy3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy3.Text
                 dba.Command.Parameters.Add("@dummy4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy4.Text
-                dba.Command.Parameters.Add("@tensu", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtTensu.Text
+                dba.Command.Parameters.Add("@tensu", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtTensu.Text
                 dba.Command.Parameters.Add("@setsumeibun", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtSetsumeibun.Text
                 dba.Command.Parameters.Add("@url", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtUrl.Text
                 dba.Command.Parameters.Add("@WriteDateTime", NpgsqlTypes.NpgsqlDbType.Varchar).Value = udate
@@ -279,7 +280,7 @@ Partial Public Class frmMondaiEditor
                 dr.koushinsya_code = ""
                 dr.koushinsya_name = ""
 
-                dsnayutadb1.tbl_question.Rows.Add(dr)
+                GridUpdate(grdResult, dsnayutadb1, "tbl_question", Sub() dsnayutadb1.tbl_question.Rows.Add(dr))
 
                 txtTouroku_Nichiji.Text = udate
                 txtTourokusya_code.Text = ""
@@ -341,9 +342,9 @@ Partial Public Class frmMondaiEditor
 
                 dba.Command.Parameters.Clear()
                 dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtSeqno.Text
-                dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
-                dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtMondai_seqno.Text
+                dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+                dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
+                dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_seqno.Text
                 dba.Command.Parameters.Add("@mondai_title", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMondai_title.Text
                 dba.Command.Parameters.Add("@mondaibun", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMondaibun.Text
                 dba.Command.Parameters.Add("@seikai", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtSeikai.Text
@@ -351,7 +352,7 @@ Partial Public Class frmMondaiEditor
                 dba.Command.Parameters.Add("@dummy2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy2.Text
                 dba.Command.Parameters.Add("@dummy3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy3.Text
                 dba.Command.Parameters.Add("@dummy4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtDummy4.Text
-                dba.Command.Parameters.Add("@tensu", NpgsqlTypes.NpgsqlDbType.Numeric).Value = txtTensu.Text
+                dba.Command.Parameters.Add("@tensu", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtTensu.Text
                 dba.Command.Parameters.Add("@setsumeibun", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtSetsumeibun.Text
                 dba.Command.Parameters.Add("@url", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtUrl.Text
                 dba.Command.Parameters.Add("@touroku_Nichiji", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtTouroku_Nichiji.Text

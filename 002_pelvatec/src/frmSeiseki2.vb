@@ -57,21 +57,21 @@ Partial Public Class frmSeiseki2
         ' in this form fills them, so they must be set before the form is first shown, when Load
         ' fires.
         cls.DataAdapter.SelectCommand.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = Trim(txtContents_code.Text)
-        cls.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = Trim(txtSeqno.Text)
+        cls.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = Trim(txtSeqno.Text)
 
         strSQL += " ORDER BY contents_code ASC, seqno ASC, mondai_bangou ASC, user_code ASC"
 
         Try
 
             cls.DataAdapter.SelectCommand.CommandText = strSQL
-            cls.DataAdapter.Fill(dsnayutadb1, "tbl_seiseki")
+            GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() cls.DataAdapter.Fill(dsnayutadb1, "tbl_seiseki"))
 
         Catch ex As Exception
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & Err.Number & ":" & Err.Description, _
                     MsgBoxStyle.Exclamation, "エラー発生")
         End Try
 
-        grdResult.CurrentRowIndex = 0
+        BindingContext(dsnayutadb1, "tbl_seiseki").Position = 0
         ' Called directly so the counter and details refresh even when row 0 was already current.
         Call grdResult_CurrentCellChanged(sender, e)
 
@@ -108,7 +108,7 @@ Partial Public Class frmSeiseki2
         lblDataCount.Text = FormatNumber(BindingContext(dsnayutadb1, "tbl_seiseki").Position + 1, 0, TriState.True, TriState.True, TriState.True) & " / " & _
                             FormatNumber(BindingContext(dsnayutadb1, "tbl_seiseki").Count, 0, TriState.True, TriState.True, TriState.True)
 
-        If grdResult.CurrentRowIndex < 0 Then Exit Sub
+        If BindingContext(dsnayutadb1, "tbl_seiseki").Position < 0 Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -276,8 +276,8 @@ Partial Public Class frmSeiseki2
             ' The key comes from the detail boxes, which grdResult_CurrentCellChanged filled from
             ' the current row. They must still match dvRow for the same row to go in both places.
             objDBAccess.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = txtSeqno.Text
-            objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
+            objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = txtSeqno.Text
+            objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
             objDBAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
 
             objDBAccess.Command.ExecuteNonQuery()
@@ -532,7 +532,7 @@ Partial Public Class frmSeiseki2
             ' On insert the same stamp goes into both the registration and update columns. hh is
             ' the 12-hour clock with no AM/PM mark, so a time of 14:05:09.123 is written as
             ' 02:05:09.123.
-            strNowDateTime = Format(Now(), "yyyy/MM/dd hh:mm:ss.fff")
+            strNowDateTime = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
             objDBAccess.Connection.Open()
             objDBAccess.Command.Transaction = objDBAccess.Connection.BeginTransaction()
@@ -581,11 +581,11 @@ Partial Public Class frmSeiseki2
                 objDBAccess.Command.Parameters.Clear()
 
                 objDBAccess.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = txtSeqno.Text
-                objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
+                objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = txtSeqno.Text
+                objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
                 objDBAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
-                objDBAccess.Command.Parameters.Add("@kaisu", NpgsqlDbType.Numeric).Value = txtKaisu.Text
-                objDBAccess.Command.Parameters.Add("@tensu", NpgsqlDbType.Numeric).Value = txtTensu.Text
+                objDBAccess.Command.Parameters.Add("@kaisu", NpgsqlDbType.Unknown).Value = txtKaisu.Text
+                objDBAccess.Command.Parameters.Add("@tensu", NpgsqlDbType.Unknown).Value = txtTensu.Text
                 objDBAccess.Command.Parameters.Add("@WriteDateTime", NpgsqlDbType.Varchar).Value = strNowDateTime
                 objDBAccess.Command.Parameters.Add("@tourokusya_code", NpgsqlDbType.Varchar).Value = ""
                 objDBAccess.Command.Parameters.Add("@tourokusya_name", NpgsqlDbType.Varchar).Value = ""
@@ -612,7 +612,7 @@ Partial Public Class frmSeiseki2
                 drMyRow.koushinsya_code = ""
                 drMyRow.koushinsya_name = ""
 
-                dsnayutadb1.tbl_seiseki.Rows.Add(drMyRow)
+                GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() dsnayutadb1.tbl_seiseki.Rows.Add(drMyRow))
 
                 txtTouroku_Nichiji.Text = strNowDateTime
                 txtTourokusya_code.Text = ""
@@ -672,11 +672,11 @@ Partial Public Class frmSeiseki2
                 objDBAccess.Command.Parameters.Clear()
 
                 objDBAccess.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = txtSeqno.Text
-                objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Numeric).Value = txtMondai_bangou.Text
+                objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = txtSeqno.Text
+                objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
                 objDBAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
-                objDBAccess.Command.Parameters.Add("@kaisu", NpgsqlDbType.Numeric).Value = txtKaisu.Text
-                objDBAccess.Command.Parameters.Add("@tensu", NpgsqlDbType.Numeric).Value = txtTensu.Text
+                objDBAccess.Command.Parameters.Add("@kaisu", NpgsqlDbType.Unknown).Value = txtKaisu.Text
+                objDBAccess.Command.Parameters.Add("@tensu", NpgsqlDbType.Unknown).Value = txtTensu.Text
                 ' Registration time and registrant come from the hidden boxes filled from the
                 ' loaded row, so they are kept; only the update stamp changes.
                 objDBAccess.Command.Parameters.Add("@touroku_Nichiji", NpgsqlDbType.Varchar).Value = txtTouroku_Nichiji.Text

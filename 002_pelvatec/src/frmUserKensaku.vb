@@ -58,7 +58,7 @@ Public Class frmUserKensaku
 
         Try
             Db.DataAdapter.SelectCommand.CommandText = strSQL
-            Db.DataAdapter.Fill(DsNayutadb1, "tbl_user")
+            GridUpdate(grdResult, DsNayutadb1, "tbl_user", Sub() Db.DataAdapter.Fill(DsNayutadb1, "tbl_user"))
         Catch ex As Exception
             ' On failure the grid stays empty, because the table was cleared before the query.
             MsgBox(Err.Description)

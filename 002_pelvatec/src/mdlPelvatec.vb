@@ -437,26 +437,26 @@ Module mdlPelvatec
         strSQL = strSQL & "SELECT " & SelectItemName
         strSQL = strSQL & " FROM " & TableName
         strSQL = strSQL & " WHERE " & TableName & "." & Key1 & " = @Key1"
-        DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val1
+        DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val1
 
         If Key2 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key2 & " = @Key2"
-            DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val2
+            DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val2
         End If
 
         If Key3 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key3 & " = @Key3"
-            DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val3
+            DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val3
         End If
 
         If Key4 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key4 & " = @Key4"
-            DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val4
+            DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val4
         End If
 
         If Key5 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key5 & " = @Key5"
-            DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val5
+            DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val5
         End If
 
         If WherePhrase <> "" Then
@@ -513,26 +513,26 @@ Module mdlPelvatec
         strSQL = strSQL & "SELECT " & SelectItemName
         strSQL = strSQL & " FROM " & TableName
         strSQL = strSQL & " WHERE " & TableName & "." & Key1 & " = @Key1"
-        DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val1
+        DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val1
 
         If Key2 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key2 & " = @Key2"
-            DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val2
+            DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val2
         End If
 
         If Key3 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key3 & " = @Key3"
-            DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val3
+            DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val3
         End If
 
         If Key4 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key4 & " = @Key4"
-            DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val4
+            DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val4
         End If
 
         If Key5 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key5 & " = @Key5"
-            DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val5
+            DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val5
         End If
 
         If WherePhrase <> "" Then
@@ -625,6 +625,17 @@ Module mdlPelvatec
            "\d{3}(-(\d{4}|\d{2}))?")
 
     End Function
+
+    '-----------------------------------------------------------------------------------------------------------------
+    '　一覧グリッドの表の行を入れ替える
+    '　（Mono の読み取り専用 DataGrid は、表示中の表が空から行を持つと行の選択が効かなくなるため、
+    '　　入れ替えの間はグリッドを表から外し、入れ替え後に結び直す）
+    '-----------------------------------------------------------------------------------------------------------------
+    Public Sub GridUpdate(ByVal grd As DataGrid, ByVal ds As DataSet, ByVal TableName As String, ByVal Update As Action)
+        grd.DataSource = Nothing
+        Update()
+        grd.SetDataBinding(ds, TableName)
+    End Sub
 
     '-----------------------------------------------------------------------------------------------------------------
     ' エラープロバイダのエラー表示をクリア

@@ -1,0 +1,230 @@
+Imports pelvatec
+
+''' <summary>
+''' Contents editing: the contents search, the page editor and the question and result editors
+''' it opens, driven through their controls.
+''' </summary>
+Public Class ContentsEditingTests
+
+    Public Sub New()
+        Db.Ensure()
+        For Each t In {"tbl_contents_header", "tbl_contents_detail", "tbl_question", "tbl_shitsumonhyou", "tbl_seiseki", "tbl_user"}
+            Db.Exec("DELETE FROM " & t)
+        Next
+        Db.Exec("INSERT INTO tbl_contents_header (contents_code, contents_name) VALUES ('K1', 'あさ'), ('K2', 'いぬ'), ('X3', 'いえ')")
+    End Sub
+
+    ' The page editor as the header screen's 内容編集 opens it.
+    Private Function Detail(ByVal code As String) As frmContentsEditorDetail
+        Dim d As New frmContentsEditorDetail
+        d.txtContents_code.Text = code
+        d.txtContents_name.Text = "名前"
+        Return Dialogs.Shown(d)
+    End Function
+
+    ' A text box of the screen, by name.
+    Private Function Box(ByVal frm As Form, ByVal name As String) As TextBox
+        Return frm.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm, Nothing)
+    End Function
+
+    ' The question and result editors as the page editor's buttons open them.
+    Private Function Page(Of T As Form)(ByVal frm As T, ByVal seqno As String) As T
+        Box(frm, "txtContents_code").Text = "K1"
+        Box(frm, "txtSeqno").Text = seqno
+        Return Dialogs.Shown(frm)
+    End Function
+
+    Private Function Pages() As String
+        Return Db.Scalar("SELECT string_agg(seqno || ':' || contents_name || ':' || syurui, ',' ORDER BY seqno) FROM tbl_contents_detail WHERE contents_code = 'K1'") & ""
+    End Function
+
+    <Fact>
+    Public Sub ContentsSearchFindsMovesClearsAndPicks()
+        Using k = Dialogs.Shown(New frmContentsKensaku)
+            k.txtKensaku2.Text = "い"
+            k.btn検索.PerformClick()
+            Assert.Equal({"K2", "X3"}, {k.grdResult(0, 0), k.grdResult(1, 0)})
+            k.btnMoveLast.PerformClick()
+            Assert.Equal(1, k.grdResult.CurrentRowIndex)
+            k.btnMoveFirst.PerformClick()
+            Assert.Equal(0, k.grdResult.CurrentRowIndex)
+
+            k.txtKensaku1.Text = "X"
+            k.btn検索.PerformClick()
+            Assert.Equal("X3", k.grdResult(0, 0))
+            k.btn選択.PerformClick()
+            Assert.Equal(DialogResult.OK, k.DialogResult)
+
+            k.btnクリア.PerformClick()
+            Assert.Equal("", k.txtKensaku1.Text & k.txtKensaku2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageEditorAddsChangesMovesAndDeletesPages()
+        Using d = Detail("K1")
+            For Each name In {"はじめ", "問題", "感想"}
+                d.btn新規追加.PerformClick()
+                d.txtDContents_name.Text = name
+                If name = "はじめ" Then d.txtDUrl.Text = "http://localhost/a.htm" Else d.rdoTest.Checked = True
+                Assert.Empty(Dialogs.Run(Sub() d.btn登録.PerformClick()))
+            Next
+            Assert.Equal("1:はじめ:normal,2:問題:test,3:感想:test", Pages())
+            Assert.Matches("^\d{4}/\d\d/\d\d \d\d:\d\d:\d\d\.\d{3}$", Db.Scalar("SELECT touroku_nichiji FROM tbl_contents_detail WHERE seqno = 3"))
+
+            d.rdoShitsumonhyou.Checked = True
+            Assert.Empty(Dialogs.Run(Sub() d.btn登録.PerformClick()))
+            Assert.EndsWith("3:感想:shitsumonhyou", Pages())
+
+            d.TabControl1.SelectedIndex = 0
+            d.grdResult.CurrentRowIndex = 1
+            Dialogs.Run(Sub() d.btnUp.PerformClick(), DialogResult.Yes)
+            Assert.Equal("1:問題:test,2:はじめ:normal,3:感想:shitsumonhyou", Pages())
+            Dialogs.Run(Sub() d.btnDown.PerformClick(), DialogResult.Yes)
+            Assert.Equal("1:はじめ:normal,2:問題:test,3:感想:shitsumonhyou", Pages())
+
+            Db.Exec("INSERT INTO tbl_question (contents_code, seqno, mondai_bangou, mondai_seqno) VALUES ('K1', 2, 1, 1)")
+            Db.Exec("INSERT INTO tbl_shitsumonhyou VALUES ('K1', 2, 1, '', 'x', '', '', 'x', '', '')")
+            d.grdResult.CurrentRowIndex = 1
+            Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.No)
+            Assert.Equal(3L, Db.Scalar("SELECT count(*) FROM tbl_contents_detail"))
+            Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.Yes)
+            Assert.Equal("1:はじめ:normal,3:感想:shitsumonhyou", Pages())
+            Assert.Equal(0L, Db.Scalar("SELECT (SELECT count(*) FROM tbl_question) + (SELECT count(*) FROM tbl_shitsumonhyou)"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageEditorChecksNameAndUrlAndPreviews()
+        Using d = Detail("K1")
+            d.btn新規追加.PerformClick()
+            Assert.Equal("ページ名未入力|ページ名を入力して下さい。", Dialogs.Run(Sub() d.btn登録.PerformClick())(0))
+            d.txtDContents_name.Text = "頁"
+            Assert.Equal("ＵＲＬ未入力|ＵＲＬを入力して下さい。", Dialogs.Run(Sub() d.btn登録.PerformClick())(0))
+            d.txtDUrl.Text = "a.htm"
+            Assert.Equal("ＵＲＬ形式不正|ＵＲＬの形式が正しくありません。", Dialogs.Run(Sub() d.btn登録.PerformClick())(0))
+            Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_contents_detail"))
+
+            d.txtDUrl.Text = "http://localhost/a.htm"
+            d.btn確認表示.PerformClick()
+            Assert.Equal(2, d.TabControl1.SelectedIndex)
+            Assert.Equal("http://localhost/a.htm", d.AxWebBrowser1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageButtonsOpenTheirEditorsWithThePageKeys()
+        Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '試験', 'test'), ('K1', 2, '感想', 'shitsumonhyou')")
+        Dim opened As New List(Of String)
+        Dim note As Action(Of Form) = Sub(f)
+                                          opened.Add(f.GetType().Name & ":" & Box(f, "txtContents_code").Text & ":" & Box(f, "txtSeqno").Text)
+                                          f.Close()
+                                      End Sub
+        Using d = Detail("K1")
+            d.TabControl1.SelectedIndex = 1
+            Dialogs.RunWith(Sub() d.btn問題編集.PerformClick(), note)
+            Dialogs.RunWith(Sub() d.btn成績管理.PerformClick(), note)
+            d.TabControl1.SelectedIndex = 0
+            d.grdResult.CurrentRowIndex = 1
+            d.TabControl1.SelectedIndex = 1
+            Dialogs.RunWith(Sub() d.btn質問票編集.PerformClick(), note)
+            Dialogs.RunWith(Sub() d.btn回答票管理.PerformClick(), note)
+        End Using
+        Assert.Equal({"frmMondaiEditor:K1:1", "frmSeiseki2:K1:1", "frmShitsumonhyou:K1:2", "frmKaitouhyou2:K1:2"}, opened)
+    End Sub
+
+    Private Sub FillQuestion(ByVal m As frmMondaiEditor, ByVal bangou As String, ByVal tensu As String)
+        m.txtMondai_bangou.Text = bangou
+        m.txtMondai_seqno.Text = "1"
+        m.txtTensu.Text = tensu
+        m.txtMondai_title.Text = "題"
+        m.txtMondaibun.Text = "文"
+        m.txtSeikai.Text = "正"
+        m.txtDummy1.Text = "一" : m.txtDummy2.Text = "二" : m.txtDummy3.Text = "三" : m.txtDummy4.Text = "四"
+    End Sub
+
+    <Fact>
+    Public Sub QuestionEditorAddsChangesAndDeletesQuestions()
+        Using m = Page(New frmMondaiEditor, "1")
+            m.btn新規追加.PerformClick()
+            FillQuestion(m, "1", "10")
+            Assert.Empty(Dialogs.Run(Sub() m.btn登録.PerformClick()))
+            Assert.Equal(10D, Db.Scalar("SELECT tensu FROM tbl_question WHERE contents_code = 'K1' AND seqno = 1 AND mondai_bangou = 1"))
+
+            m.txtTensu.Text = "20"
+            Assert.Empty(Dialogs.Run(Sub() m.btn登録.PerformClick()))
+            Assert.Equal(20D, Db.Scalar("SELECT tensu FROM tbl_question WHERE mondai_bangou = 1"))
+
+            m.TabControl1.SelectedIndex = 0
+            Dialogs.Run(Sub() m.btn削除.PerformClick(), DialogResult.Yes)
+            Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_question"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuestionEditorRefusesDuplicatesAndBadNumbersAndPreviewsTheImage()
+        Db.Exec("INSERT INTO tbl_question (contents_code, seqno, mondai_bangou, mondai_seqno, mondai_title) VALUES ('K1', 1, 1, 1, '元')")
+        Using m = Page(New frmMondaiEditor, "1")
+            m.btn新規追加.PerformClick()
+            FillQuestion(m, "1", "10")
+            Assert.Equal({"ＤＢ登録済|入力されたレコードは既に登録されています。"}, Dialogs.Run(Sub() m.btn登録.PerformClick()))
+            Assert.Equal("元", Db.Scalar("SELECT mondai_title FROM tbl_question"))
+
+            FillQuestion(m, "x", "10")
+            Assert.Equal("問題番号入力エラー|問題番号は数値で入力して下さい。", Dialogs.Run(Sub() m.btn登録.PerformClick())(0))
+            FillQuestion(m, "2", "")
+            Assert.Equal("点数未入力|点数を入力して下さい。", Dialogs.Run(Sub() m.btn登録.PerformClick())(0))
+            Assert.Equal(1L, Db.Scalar("SELECT count(*) FROM tbl_question"))
+
+            m.txtUrl.Text = "http://localhost/q.png"
+            m.btn確認表示.PerformClick()
+            Assert.Equal("http://localhost/q.png", m.AxWebBrowser1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResultEditorKeepsResultsOfKnownUsers()
+        Db.Exec("INSERT INTO tbl_user (user_code, user_name) VALUES ('U1', '一郎'), ('U2', '二郎')")
+        Using s = Page(New frmSeiseki2, "1")
+            s.btn新規追加.PerformClick()
+            s.txtMondai_bangou.Text = "1"
+            s.txtUser_code.Text = "U9"
+            s.txtKaisu.Text = "1"
+            s.txtTensu.Text = "80"
+            Assert.Equal("ＤＢ未登録|入力されたユーザコードはＤＢに登録されていません。", Dialogs.Run(Sub() s.btn登録.PerformClick())(0))
+
+            Dialogs.RunWith(Sub() s.btnUser_kensaku.PerformClick(),
+                            Sub(f)
+                                Dim k = CType(f, frmUserKensaku)
+                                k.txtKensaku2.Text = "二"
+                                k.btn検索.PerformClick()
+                                k.btn選択.PerformClick()
+                            End Sub)
+            Assert.Equal("U2:二郎", s.txtUser_code.Text & ":" & s.txtUser_name.Text)
+            Assert.Empty(Dialogs.Run(Sub() s.btn登録.PerformClick()))
+            Assert.Equal(80D, Db.Scalar("SELECT tensu FROM tbl_seiseki WHERE user_code = 'U2' AND contents_code = 'K1' AND seqno = 1 AND mondai_bangou = 1"))
+
+            s.txtTensu.Text = "90"
+            Assert.Empty(Dialogs.Run(Sub() s.btn登録.PerformClick()))
+            Assert.Equal(90D, Db.Scalar("SELECT tensu FROM tbl_seiseki"))
+
+            s.TabControl1.SelectedIndex = 0
+            Dialogs.Run(Sub() s.btn削除.PerformClick(), DialogResult.Yes)
+            Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_seiseki"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResultEditorLooksTheUserNameUpWhenTheCodeBoxIsLeft()
+        Db.Exec("INSERT INTO tbl_user (user_code, user_name) VALUES ('U1', '一郎')")
+        Using s = Page(New frmSeiseki2, "1")
+            s.btn新規追加.PerformClick()
+            s.txtUser_code.Focus()
+            s.txtUser_code.Text = "U1"
+            s.txtKaisu.Focus()
+            Application.DoEvents()
+            Assert.Equal("一郎", s.txtUser_name.Text)
+        End Using
+    End Sub
+
+End Class
