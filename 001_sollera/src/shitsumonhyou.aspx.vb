@@ -101,7 +101,7 @@ Partial Public Class shitsumonhyou
         DB.Command.CommandText = sql
         DB.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = contents_code
         DB.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = seqno
-        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Varchar).Value = shitsumon_bangou
+        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Unknown).Value = shitsumon_bangou
         Try
             DB.Connection.Open()
             DB.DataReader = DB.Command.ExecuteReader()
@@ -136,7 +136,7 @@ Partial Public Class shitsumonhyou
         DB.Command.CommandText = sql
         DB.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = contents_code
         DB.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = seqno
-        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Varchar).Value = shitsumon_bangou
+        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Unknown).Value = shitsumon_bangou
         Try
             DB.Connection.Open()
             DB.DataReader = DB.Command.ExecuteReader()
@@ -174,7 +174,7 @@ Partial Public Class shitsumonhyou
         DB.Command.CommandText = sql
         DB.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = contents_code
         DB.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = seqno
-        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Varchar).Value = shitsumon_bangou
+        DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Unknown).Value = shitsumon_bangou
         Try
             DB.Connection.Open()
             DB.DataReader = DB.Command.ExecuteReader()

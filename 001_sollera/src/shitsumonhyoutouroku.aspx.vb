@@ -94,7 +94,7 @@ Public Class shitsumonhyoutouroku
             DB.Command.Parameters.Clear()
             DB.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = contents_code
             DB.Command.Parameters.Add("@seqno", NpgsqlDbType.Numeric).Value = seqno
-            DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Varchar).Value = shitsumon_bangou
+            DB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlDbType.Unknown).Value = shitsumon_bangou
             DB.Command.Parameters.Add("@kaitou", NpgsqlDbType.Varchar).Value = kaitou
             ' One value fills both timestamp columns, so registered and updated times are equal on
             ' insert. In a custom format "/" and ":" are replaced by the current culture's

@@ -117,7 +117,7 @@ Public Class test
         dba.Command.CommandText = sql
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
         dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
 
         Try
             dba.Connection.Open()
@@ -161,7 +161,7 @@ Public Class test
         dba.Command.CommandText = sql
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
         dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
 
         Try
             dba.Connection.Open()
@@ -213,7 +213,7 @@ Public Class test
         dba.Command.CommandText = sql
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
         dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
 
         Try
             dba.Connection.Open()
