@@ -327,34 +327,34 @@ Module Module1
         'WHERE句の生成
         strSQL = strSQL & " WHERE " & TableName & "." & Key1 & " = @Key1"
         'コマンドにパラメータを追加する
-        objDB.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val1
+        objDB.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val1
 
         'WHERE句の生成
         If Key2 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key2 & " = @Key2"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val2
+            objDB.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val2
         End If
 
         'WHERE句の生成
         If Key3 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key3 & " = @Key3"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val3
+            objDB.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val3
         End If
 
         'WHERE句の生成
         If Key4 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key4 & " = @Key4"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val4
+            objDB.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val4
         End If
 
         'WHERE句の生成
         If Key5 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key5 & " = @Key5"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val5
+            objDB.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val5
         End If
 
         'WHERE句の生成
@@ -429,34 +429,34 @@ Module Module1
         'WHERE句の生成
         strSQL = strSQL & " WHERE " & TableName & "." & Key1 & " = @Key1"
         'コマンドにパラメータを追加する
-        objDB.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val1
+        objDB.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val1
 
         'WHERE句の生成
         If Key2 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key2 & " = @Key2"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val2
+            objDB.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val2
         End If
 
         'WHERE句の生成
         If Key3 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key3 & " = @Key3"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val3
+            objDB.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val3
         End If
 
         'WHERE句の生成
         If Key4 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key4 & " = @Key4"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val4
+            objDB.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val4
         End If
 
         'WHERE句の生成
         If Key5 <> "" Then
             strSQL = strSQL & " AND " & TableName & "." & Key5 & " = @Key5"
             'コマンドにパラメータを追加する
-            objDB.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Val5
+            objDB.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Val5
         End If
 
         'WHERE句の生成

@@ -109,8 +109,8 @@ Public Class bbs
                 SqlString = SqlString & " ORDER BY hatsugen_no DESC, henshin_no ASC"
 
                 db_henshin.Command.Parameters.Clear()
-                db_henshin.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = db.DataReader("contents_code")
-                db_henshin.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = db.DataReader("hatsugen_no")
+                db_henshin.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = db.DataReader("contents_code")
+                db_henshin.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = db.DataReader("hatsugen_no")
 
                 db_henshin.Command.CommandText = SqlString
 
@@ -164,7 +164,7 @@ Public Class bbs
 
         db.Command.CommandText = SqlString
 
-        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
+        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
 
         Try
 
@@ -197,7 +197,7 @@ Public Class bbs
         SqlString = SqlString & " LIMIT " & ConfigurationSettings.AppSettings("bbs_page_count")
 
         db.Command.Parameters.Clear()
-        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
+        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
 
         Return (SqlString)
 
@@ -223,8 +223,8 @@ Public Class bbs
 
         db.Command.CommandText = SqlString
         db.Command.Parameters.Clear()
-        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
-        db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = LatestHatsugenNo
+        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
+        db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = LatestHatsugenNo
         Try
 
             db.Connection.Open()
@@ -248,8 +248,8 @@ Public Class bbs
                     End If
 
                     db.Command.Parameters.Clear()
-                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
-                    db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = LatestHatsugenNo
+                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
+                    db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = LatestHatsugenNo
 
                     Return (SqlString)
                 End If
@@ -286,8 +286,8 @@ Public Class bbs
 
         db.Command.CommandText = SqlString
         db.Command.Parameters.Clear()
-        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
-        db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = LatestHatsugenNo
+        db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
+        db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = LatestHatsugenNo
         Try
 
             db.Connection.Open()
@@ -305,7 +305,7 @@ Public Class bbs
                     SqlString = SqlString & " LIMIT " & ConfigurationSettings.AppSettings("bbs_page_count")
                     SqlString = SqlString & " OFFSET " & CType(AllDataCount - CType(ConfigurationSettings.AppSettings("bbs_page_count"), Double), String)
                     db.Command.Parameters.Clear()
-                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
+                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
 
                     Return (SqlString)
                 Else
@@ -320,8 +320,8 @@ Public Class bbs
                     SqlString = SqlString & " LIMIT " & ConfigurationSettings.AppSettings("bbs_page_count") & " OFFSET 0"
 
                     db.Command.Parameters.Clear()
-                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Numeric).Value = Request.QueryString("contents_code")
-                    db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = LatestHatsugenNo
+                    db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
+                    db.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = LatestHatsugenNo
 
                     Return (SqlString)
                 End If

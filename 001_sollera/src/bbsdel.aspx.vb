@@ -117,8 +117,8 @@ Public Class bbsdel
 
             'パラメータを設定してやる
             [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Request.QueryString("contents_code")
-            [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = Request.QueryString("hatsugen_no")
-            [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = Request.QueryString("henshin_no")
+            [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("hatsugen_no")
+            [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("henshin_no")
 
             'SQLを実行してデータを取得する
             Try
@@ -179,8 +179,8 @@ Public Class bbsdel
 
         'パラメータを設定してやる
         [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
-        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHenshin_no.Text
+        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
+        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
 
         'SQLを実行してデータを取得する
         Try
@@ -240,8 +240,8 @@ Public Class bbsdel
         'パラメータを設定してやる
         [MyClass].Command.Parameters.Clear()
         [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
-        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHenshin_no.Text
+        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
+        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
 
         'SQLを実行する
         Try
@@ -264,7 +264,7 @@ Public Class bbsdel
                 'パラメータを設定してやる
                 [MyClass].Command.Parameters.Clear()
                 [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
+                [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
             End If
 
             [MyClass].Command.ExecuteNonQuery()

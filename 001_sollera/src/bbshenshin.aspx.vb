@@ -76,8 +76,8 @@ Public Class bbshenshin
         sqlSentence = sqlSentence & "   AND tbl_bbs.henshin_no    = @henshin_no"
         dba.Command.CommandText = sqlSentence
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Request.QueryString("contents_code"))
-        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Request.QueryString("hatsugen_no"))
-        dba.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Request.QueryString("henshin_no"))
+        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Request.QueryString("hatsugen_no"))
+        dba.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Request.QueryString("henshin_no"))
 
         '読み込み
         Try
@@ -131,7 +131,7 @@ Public Class bbshenshin
         sqlSentence = sqlSentence & " LIMIT 1"
         dba.Command.CommandText = sqlSentence
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Request.QueryString("contents_code"))
-        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Request.QueryString("hatsugen_no"))
+        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Request.QueryString("hatsugen_no"))
 
         Try
             '読み込み
@@ -196,7 +196,7 @@ Public Class bbshenshin
         dba.Command.CommandText = sqlSentence
         dba.Command.Parameters.Clear()
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtContents_code.Text)
-        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Me.txtHatsugen_no.Text)
+        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Me.txtHatsugen_no.Text)
         dba.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (lngMaxHenshin_no)
         dba.Command.Parameters.Add("@title", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtTitle.Text)
         dba.Command.Parameters.Add("@naiyou", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtNaiyou.Text)
@@ -255,7 +255,7 @@ Public Class bbshenshin
                 dba.Command.CommandText = sqlSentence
                 dba.Command.Parameters.Clear()
                 dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtContents_code.Text)
-                dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Me.txtHatsugen_no.Text)
+                dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Me.txtHatsugen_no.Text)
                 dba.Command.Parameters.Add("@mail", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtMail.Text)
                 dba.Command.Parameters.Add("@user_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtUser_code.Text)
                 dba.Command.Parameters.Add("@user_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtUser_name.Text)
@@ -316,7 +316,7 @@ Public Class bbshenshin
         sqlSentence = sqlSentence & "   AND tbl_bbsmail.hatsugen_no   = @hatsugen_no"
         dba.Command.CommandText = sqlSentence
         dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = (Me.txtContents_code.Text)
-        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Numeric).Value = (Me.txtHatsugen_no.Text)
+        dba.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = (Me.txtHatsugen_no.Text)
 
         Try
 

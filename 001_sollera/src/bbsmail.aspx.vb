@@ -100,7 +100,7 @@ Public Class bbsmail
 
         oDataBaseAccess.Command.CommandText = strSQL
         oDataBaseAccess.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Request.QueryString("contents_code")
-        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = Request.QueryString("hatsugen_no")
+        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("hatsugen_no")
 
         Try
             oDataBaseAccess.Connection.Open()
@@ -192,7 +192,7 @@ Public Class bbsmail
         oDataBaseAccess.Command.CommandText = strSQL
         oDataBaseAccess.Command.Parameters.Clear()
         oDataBaseAccess.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
+        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
         oDataBaseAccess.Command.Parameters.Add("@mail", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMail.Text
         oDataBaseAccess.Command.Parameters.Add("@user_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ""
         oDataBaseAccess.Command.Parameters.Add("@user_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ""
@@ -268,7 +268,7 @@ SkipInsert:
         oDataBaseAccess.Command.CommandText = strSQL
         '-----------------------------------------------------------------
         oDataBaseAccess.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
+        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
         oDataBaseAccess.Command.Parameters.Add("@mail", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMail.Text
 
         Try
@@ -329,7 +329,7 @@ SkipInsert:
         oDataBaseAccess.Command.CommandText = strSQL
         oDataBaseAccess.Command.Parameters.Clear()
         oDataBaseAccess.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Integer).Value = txtHatsugen_no.Text
+        oDataBaseAccess.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
         oDataBaseAccess.Command.Parameters.Add("@mail", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMail.Text
 
         '-----------------------------------------------------------------

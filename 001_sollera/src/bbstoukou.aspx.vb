@@ -151,7 +151,7 @@ Public Class bbstoukou
         objDB.Command.Parameters.Add("@user_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtUser_name.Text
         objDB.Command.Parameters.Add("@password", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtPassword.Text
         objDB.Command.Parameters.Add("@mail", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtMail.Text
-        objDB.Command.Parameters.Add("@WriteDateTime", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Format(Now(), "yyyy/MM/dd HH:mm.dd.fff")
+        objDB.Command.Parameters.Add("@WriteDateTime", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
         Try
             '接続
@@ -205,7 +205,7 @@ Public Class bbstoukou
                 objDB.Command.Parameters.Add("@user_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtUser_code.Text
                 objDB.Command.Parameters.Add("@user_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtUser_name.Text
                 objDB.Command.Parameters.Add("@password", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtPassword.Text
-                objDB.Command.Parameters.Add("@WriteDateTime", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Format(Now(), "yyyy/MM/dd HH:mm.dd.fff")
+                objDB.Command.Parameters.Add("@WriteDateTime", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
 
                 'メール通知先情報登録
