@@ -44,6 +44,13 @@ Public Class Dialogs
         Return frm
     End Function
 
+    ' Answers a file dialog (Mono's form) as a user does: types the path and presses Save or Open.
+    Public Shared Sub ChooseFile(ByVal f As Form, ByVal path As String)
+        Dim all = f.Controls.Cast(Of Control)()
+        all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+        all.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+    End Sub
+
     Private Shared Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If seen.Contains(f) OrElse Not f.Visible Then Continue For

@@ -194,22 +194,22 @@ Public Class ClassImportFile
                 Sql = Sql & " WHERE " & Key1 & " = @Key1"
                 ' Keys are compared as varchar text. A DBNull value from the file becomes an empty
                 ' string through ToString.
-                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ExcelAccess.DataReader.Item(Key1).ToString
+                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = ExcelAccess.DataReader.Item(Key1).ToString
                 If Key2 <> "" Then
                     Sql = Sql & "   AND " & Key2 & " = @Key2"
-                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ExcelAccess.DataReader.Item(Key2).ToString
+                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = ExcelAccess.DataReader.Item(Key2).ToString
                 End If
                 If Key3 <> "" Then
                     Sql = Sql & "   AND " & Key3 & " = @Key3"
-                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ExcelAccess.DataReader.Item(Key3).ToString
+                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = ExcelAccess.DataReader.Item(Key3).ToString
                 End If
                 If Key4 <> "" Then
                     Sql = Sql & "   AND " & Key4 & " = @Key4"
-                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ExcelAccess.DataReader.Item(Key4).ToString
+                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = ExcelAccess.DataReader.Item(Key4).ToString
                 End If
                 If Key5 <> "" Then
                     Sql = Sql & "   AND " & Key5 & " = @Key5"
-                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = ExcelAccess.DataReader.Item(Key5).ToString
+                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = ExcelAccess.DataReader.Item(Key5).ToString
                 End If
                 DBAccess.Command.CommandText = Sql
                 DBAccess.DataReader = DBAccess.Command.ExecuteReader
@@ -366,22 +366,22 @@ Public Class ClassImportFile
                 Sql = "" : Sql = Sql & "SELECT *"
                 Sql = Sql & " FROM " & TableName
                 Sql = Sql & " WHERE " & Key1 & " = @Key1"
-                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = CsvAccess.DataReader.Item(Key1).ToString
+                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = CsvAccess.DataReader.Item(Key1).ToString
                 If Key2 <> "" Then
                     Sql = Sql & "   AND " & Key2 & " = @Key2"
-                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = CsvAccess.DataReader.Item(Key2).ToString
+                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = CsvAccess.DataReader.Item(Key2).ToString
                 End If
                 If Key3 <> "" Then
                     Sql = Sql & "   AND " & Key3 & " = @Key3"
-                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = CsvAccess.DataReader.Item(Key3).ToString
+                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = CsvAccess.DataReader.Item(Key3).ToString
                 End If
                 If Key4 <> "" Then
                     Sql = Sql & "   AND " & Key4 & " = @Key4"
-                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = CsvAccess.DataReader.Item(Key4).ToString
+                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = CsvAccess.DataReader.Item(Key4).ToString
                 End If
                 If Key5 <> "" Then
                     Sql = Sql & "   AND " & Key5 & " = @Key5"
-                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = CsvAccess.DataReader.Item(Key5).ToString
+                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = CsvAccess.DataReader.Item(Key5).ToString
                 End If
                 DBAccess.Command.CommandText = Sql
                 DBAccess.DataReader = DBAccess.Command.ExecuteReader
@@ -517,22 +517,22 @@ Public Class ClassImportFile
                 Sql = Sql & " FROM " & TableName
                 Sql = Sql & " WHERE " & Key1 & " = @Key1"
                 ' Values are taken as each child element's InnerText.
-                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Varchar).Value = xel.Item(Key1).InnerText
+                DBAccess.Command.Parameters.Add("@Key1", NpgsqlTypes.NpgsqlDbType.Unknown).Value = xel.Item(Key1).InnerText
                 If Key2 <> "" Then
                     Sql = Sql & "   AND " & Key2 & " = @Key2"
-                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Varchar).Value = xel.Item(Key2).InnerText
+                    DBAccess.Command.Parameters.Add("@Key2", NpgsqlTypes.NpgsqlDbType.Unknown).Value = xel.Item(Key2).InnerText
                 End If
                 If Key3 <> "" Then
                     Sql = Sql & "   AND " & Key3 & " = @Key3"
-                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Varchar).Value = xel.Item(Key3).InnerText
+                    DBAccess.Command.Parameters.Add("@Key3", NpgsqlTypes.NpgsqlDbType.Unknown).Value = xel.Item(Key3).InnerText
                 End If
                 If Key4 <> "" Then
                     Sql = Sql & "   AND " & Key4 & " = @Key4"
-                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Varchar).Value = xel.Item(Key4).InnerText
+                    DBAccess.Command.Parameters.Add("@Key4", NpgsqlTypes.NpgsqlDbType.Unknown).Value = xel.Item(Key4).InnerText
                 End If
                 If Key5 <> "" Then
                     Sql = Sql & "   AND " & Key5 & " = @Key5"
-                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Varchar).Value = xel.Item(Key5).InnerText
+                    DBAccess.Command.Parameters.Add("@Key5", NpgsqlTypes.NpgsqlDbType.Unknown).Value = xel.Item(Key5).InnerText
                 End If
                 DBAccess.Command.CommandText = Sql
                 DBAccess.DataReader = DBAccess.Command.ExecuteReader

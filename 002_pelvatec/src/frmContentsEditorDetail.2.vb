@@ -663,12 +663,12 @@ Partial Public Class frmContentsEditorDetail
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Dim imf As New ClassImportFile
         ' contents_code and seqno are passed as the key columns for the import.
-        imf.ImportFile(Me, _
+        GridUpdate(grdResult, dsnayutadb1, "tbl_contents_detail", Sub() imf.ImportFile(Me, _
                         dsnayutadb1.tbl_contents_detail, _
                         "tbl_contents_detail", _
                         StatusBar1, _
                         "contents_code", "seqno", _
-                        "", "", "", "all")
+                        "", "", "", "all"))
         ' Reloading through the Load handler clears the dataset and fetches the imported rows from
         ' the database again.
         frmContentsEditorDetail_Load(sender, e)

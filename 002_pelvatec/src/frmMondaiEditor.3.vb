@@ -408,7 +408,7 @@ Partial Public Class frmMondaiEditor
         Dim cic As New ClassImportFile
         ' The four key columns are given in the same order as the sort and the delete filter. The
         ' form then reloads so the grid shows the database after the import.
-        cic.ImportFile(Me, dsnayutadb1.tbl_question, "tbl_question", StatusBar1, "contents_code", "seqno", "mondai_bangou", "mondai_seqno", "", "all")
+        GridUpdate(grdResult, dsnayutadb1, "tbl_question", Sub() cic.ImportFile(Me, dsnayutadb1.tbl_question, "tbl_question", StatusBar1, "contents_code", "seqno", "mondai_bangou", "mondai_seqno", "", "all"))
 
         ' 再度データを開く
         frmMondaiEditor_Load(sender, e)

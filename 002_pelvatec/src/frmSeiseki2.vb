@@ -340,7 +340,7 @@ Partial Public Class frmSeiseki2
         'インポートクラスのインスタンス生成
         Dim CscFile As New ClassImportFile()
 
-        Call CscFile.ImportFile( _
+        GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() CscFile.ImportFile( _
                 Me, _
                 dsnayutadb1.tbl_seiseki, _
                 "tbl_seiseki", _
@@ -348,9 +348,9 @@ Partial Public Class frmSeiseki2
                 "contents_code", _
                 "seqno", _
                 "mondai_bangou", _
+                "user_code", _
                 "", _
-                "", _
-                "all")
+                "all"))
 
         ' Runs the load again to query the database, so the grid shows the table as it is after
         ' the import.
