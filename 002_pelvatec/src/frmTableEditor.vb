@@ -49,6 +49,8 @@ Public Class frmTableEditor
         Try
             Db.DataAdapter.SelectCommand.CommandText = strSQL
             Db.DataAdapter.Fill(dtTable)
+            ' 登録・更新と削除の SQL は一覧の SELECT から作る
+            Dim cb As New NpgsqlCommandBuilder(Db.DataAdapter)
             grdResult.DataSource = dtTable
             StatusBar1.Panels(0).Text = dtTable.Rows.Count & " 件"
         Catch ex As Exception
@@ -83,7 +85,6 @@ Public Class frmTableEditor
                 End If
             Next
 
-            Dim cb As New NpgsqlCommandBuilder(Db.DataAdapter)
             Db.DataAdapter.Update(dtTable)
             StatusBar1.Panels(0).Text = "保存しました。"
         Catch ex As Exception
@@ -109,7 +110,6 @@ Public Class frmTableEditor
 
         Try
             dr.Delete()
-            Dim cb As New NpgsqlCommandBuilder(Db.DataAdapter)
             Db.DataAdapter.Update(New DataRow() {dr})
             StatusBar1.Panels(0).Text = "削除しました。"
         Catch ex As Exception
