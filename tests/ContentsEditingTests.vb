@@ -22,15 +22,10 @@ Public Class ContentsEditingTests
         Return Dialogs.Shown(d)
     End Function
 
-    ' A text box of the screen, by name.
-    Private Function Box(ByVal frm As Form, ByVal name As String) As TextBox
-        Return frm.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm, Nothing)
-    End Function
-
     ' The question and result editors as the page editor's buttons open them.
     Private Function Page(Of T As Form)(ByVal frm As T, ByVal seqno As String) As T
-        Box(frm, "txtContents_code").Text = "K1"
-        Box(frm, "txtSeqno").Text = seqno
+        Dialogs.Member(frm, "txtContents_code").Text = "K1"
+        Dialogs.Member(frm, "txtSeqno").Text = seqno
         Return Dialogs.Shown(frm)
     End Function
 
@@ -117,7 +112,7 @@ Public Class ContentsEditingTests
         Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '試験', 'test'), ('K1', 2, '感想', 'shitsumonhyou')")
         Dim opened As New List(Of String)
         Dim note As Action(Of Form) = Sub(f)
-                                          opened.Add(f.GetType().Name & ":" & Box(f, "txtContents_code").Text & ":" & Box(f, "txtSeqno").Text)
+                                          opened.Add(f.GetType().Name & ":" & Dialogs.Member(f, "txtContents_code").Text & ":" & Dialogs.Member(f, "txtSeqno").Text)
                                           f.Close()
                                       End Sub
         Using d = Detail("K1")

@@ -44,6 +44,11 @@ Public Class Dialogs
         Return frm
     End Function
 
+    ' A control of the screen by its name (the designers declare them Friend).
+    Public Shared Function Member(ByVal frm As Form, ByVal name As String) As Object
+        Return frm.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm, Nothing)
+    End Function
+
     ' Answers a file dialog (Mono's form) as a user does: types the path and presses Save or Open.
     Public Shared Sub ChooseFile(ByVal f As Form, ByVal path As String)
         Dim all = f.Controls.Cast(Of Control)()

@@ -29,13 +29,13 @@ Public Class ImportExportTests
             Case "tbl_question" : f = New frmMondaiEditor
             Case Else : f = New frmSeiseki2
         End Select
-        f.GetType().GetProperty("txtContents_code", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f, Nothing).Text = "E1"
-        f.GetType().GetProperty("txtSeqno", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f, Nothing).Text = "2"
+        Dialogs.Member(f, "txtContents_code").Text = "E1"
+        Dialogs.Member(f, "txtSeqno").Text = "2"
         Return Dialogs.Shown(f)
     End Function
 
     Private Function Click(ByVal f As Form, ByVal button As String, ByVal file As String, ByVal ParamArray answers() As DialogResult) As List(Of String)
-        Dim b = CType(f.GetType().GetProperty(button, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f, Nothing), Button)
+        Dim b As Button = Dialogs.Member(f, button)
         Return Dialogs.RunWith(Sub() b.PerformClick(), Sub(d) Dialogs.ChooseFile(d, file), answers)
     End Function
 

@@ -14,11 +14,10 @@ Public Class frmContentsEditorHeader
     '[function]   選択しているコンテンツのページ編集画面を表示
     '[version]    1.0
     Private Sub btn内容編集_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn内容編集.Click
-        If grdResult.CurrentRowIndex < 0 Or grdResult.CurrentRowIndex >= dtTable.DefaultView.Count Then
+        Dim dr As DataRow = CurrentRow()
+        If dr Is Nothing Then
             Exit Sub
         End If
-
-        Dim dr As DataRow = dtTable.DefaultView(grdResult.CurrentRowIndex).Row
         Dim frm As New frmContentsEditorDetail()
 
         Cursor = Cursors.WaitCursor

@@ -98,15 +98,14 @@ Public Class frmTableEditor
     '[function]   選択している行を削除
     '[version]    1.0
     Private Sub btn削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn削除.Click
-        If grdResult.CurrentRowIndex < 0 Or grdResult.CurrentRowIndex >= dtTable.DefaultView.Count Then
+        Dim dr As DataRow = CurrentRow()
+        If dr Is Nothing Then
             Exit Sub
         End If
 
         If MsgBox("選択している行を削除します。よろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "削除確認") = MsgBoxResult.No Then
             Exit Sub
         End If
-
-        Dim dr As DataRow = dtTable.DefaultView(grdResult.CurrentRowIndex).Row
 
         Try
             dr.Delete()
@@ -118,6 +117,16 @@ Public Class frmTableEditor
                    & Err.Number & ":" & Err.Description, MsgBoxStyle.Exclamation, "エラー発生")
         End Try
     End Sub
+
+    '[name]       CurrentRow
+    '[function]   一覧で選択している行（行がなければ Nothing）
+    '[version]    1.0
+    Protected Function CurrentRow() As DataRow
+        If grdResult.CurrentRowIndex < 0 Or grdResult.CurrentRowIndex >= dtTable.DefaultView.Count Then
+            Return Nothing
+        End If
+        Return dtTable.DefaultView(grdResult.CurrentRowIndex).Row
+    End Function
 
     '[name]       btnキャンセル_Click
     '[function]   画面を閉じる
