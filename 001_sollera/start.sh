@@ -24,6 +24,7 @@ http {
     listen 127.0.0.1:8080;
     root $here/src;
     index index.htm;
+    charset utf-8;
     location / {
       include /etc/nginx/fastcgi_params;
       fastcgi_param PATH_INFO "";

@@ -51,6 +51,9 @@ Public Class BbsTests
         Dim b As New Browser
         b.Get("bbs.aspx?contents_code=B1")
         Assert.Contains("返事です", b.Html)
+        Using c As New Net.Http.HttpClient
+            Assert.Equal("utf-8", c.GetAsync("http://127.0.0.1:8080/bbs.aspx?contents_code=B1").Result.Content.Headers.ContentType.CharSet)
+        End Using
         Assert.Equal(10, Regex.Matches(b.Html, "発言番号：").Count)
         Assert.DoesNotContain("<b>話2</b>", b.Html)
         Dim nextPage = WebUtility.HtmlDecode(Regex.Match(b.Html, "id=""hlinkNext"" href=""([^""]*)""").Groups(1).Value)
@@ -65,6 +68,23 @@ Public Class BbsTests
         Assert.Contains("<B>弥生</B>", b.Html)
 
         Assert.Contains("parent.location.href='index.htm'", b.Get("bbs.aspx"))
+    End Sub
+
+    <Fact>
+    Public Sub SearchPagesBackToItsFirstPage()
+        For i = 1 To 14
+            Thread(i, If(i > 12, "雑談", "話" & i))
+        Next
+        Dim b As New Browser
+        Dim threads = Function() String.Join(",", Regex.Matches(b.Html, "発言番号：(\d+)").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+        b.Get("bbs.aspx?contents_code=B1")
+        b.Post("bbs.aspx?contents_code=B1", "txtKensakuJouken", "話", "btnKensaku", "検索")
+        Dim first = threads()
+        Assert.Equal("12,11,10,9,8,7,6,5,4,3", first)
+        b.Get(WebUtility.HtmlDecode(Regex.Match(b.Html, "id=""hlinkNext"" href=""([^""]*)""").Groups(1).Value))
+        Assert.Equal("2,1", threads())
+        b.Get(WebUtility.HtmlDecode(Regex.Match(b.Html, "id=""hlinkPrev"" href=""([^""]*)""").Groups(1).Value))
+        Assert.Equal(first, threads())
     End Sub
 
     <Fact>

@@ -50,6 +50,7 @@ Public Class PelvatecTests
 
                 Dim msgs = Dialogs.Run(Sub() frm.btnVacuum.PerformClick(), DialogResult.Yes)
                 Assert.Equal("データ整理完了|データベース内のデータを整理しました。", msgs(1))
+                Assert.Equal(1L, Db.Scalar("SELECT count(last_vacuum) FROM pg_stat_user_tables WHERE relname = 'tbl_admin'"))
             End Using
         Finally
             IO.File.WriteAllText("config.xml", before)
@@ -74,6 +75,35 @@ Public Class PelvatecTests
             Password = good
             Using menu = Dialogs.Shown(New frmMenu)
             End Using
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MenuTestsTheConnectionAgainAfterDbmsSettings()
+        Dim good = Database
+        Db.Exec("DROP DATABASE IF EXISTS nayutadb_menu")
+        Database = "nayutadb_menu"
+        Try
+            Dim dbms As frmDBMSConfig = Nothing
+            Using menu = Dialogs.Shown(New frmMenu)
+                Assert.False(menu.btnContentsEditor.Enabled)
+                Dialogs.RunWith(Sub() menu.btnDBMSConfig.PerformClick(),
+                                Sub(f)
+                                    dbms = CType(f, frmDBMSConfig)
+                                    Dialogs.Run(Sub() dbms.btnCreateDB.PerformClick())
+                                    dbms.btnEnd.PerformClick()
+                                End Sub)
+                ' The screen keeps its message boxes as owned forms; Mono's finalizers fail on them.
+                dbms.Dispose()
+                Assert.True(menu.btnContentsEditor.Enabled)
+                Assert.True(menu.btnSeisekiKanri.Enabled)
+            End Using
+        Finally
+            Database = good
+            Using menu = Dialogs.Shown(New frmMenu)
+            End Using
+            Npgsql.NpgsqlConnection.ClearAllPools()
+            Db.Exec("DROP DATABASE IF EXISTS nayutadb_menu")
         End Try
     End Sub
 
@@ -121,6 +151,24 @@ Public Class PelvatecTests
             dt.Rows.Add("T9")
             Assert.StartsWith("エラー発生|", Dialogs.Run(Sub() frm.btn登録更新.PerformClick())(0))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnswerScreenSavesTwoNewAnswersToOneQuestion()
+        Db.Exec("DELETE FROM tbl_kaitouhyou")
+        Using frm = Dialogs.Shown(New frmKaitouhyou)
+            Dim dt = CType(frm.grdResult.DataSource, DataTable)
+            For Each k In {"はい", "いいえ"}
+                Dim r = dt.NewRow()
+                r("contents_code") = "C1"
+                r("seqno") = 1
+                r("shitsumon_bangou") = 1
+                r("kaitou") = k
+                dt.Rows.Add(r)
+            Next
+            Assert.Empty(Dialogs.Run(Sub() frm.btn登録更新.PerformClick()))
+        End Using
+        Assert.Equal("はい,いいえ", Db.Scalar("SELECT string_agg(kaitou, ',' ORDER BY touroku_nichiji) FROM tbl_kaitouhyou WHERE contents_code = 'C1'"))
     End Sub
 
     <Fact>

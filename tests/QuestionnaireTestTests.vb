@@ -52,6 +52,8 @@ Public Class QuestionnaireTestTests
         For Each c In {"東京", "大阪", "京都", "札幌", "福岡"}
             Assert.Matches("<label for=""RadioButton\d"">" & c & "<", b.Html)
         Next
+        Assert.Matches("^\s*不正解<br>正解：東京<br>", b.Get(MainFrameGoesTo(b.Post(page, "btnKaitou", "回答"))))
+        b.Get(page)
         Dim graded = Answer(b, page, "東京")
         Assert.Matches("^\s*正解<br>正解：東京<br>東京です。", graded)
 

@@ -220,6 +220,7 @@ Public Class bbs
         SqlString = SqlString & " WHERE contents_code = @contents_code"
         SqlString = SqlString & "   AND hatsugen_no   > @hatsugen_no"
         SqlString = SqlString & "   AND henshin_no    = 0"
+        SqlString = SqlString & "   AND hatsugen_no IN (SELECT DISTINCT hatsugen_no FROM tbl_bbs WHERE contents_code = @contents_code " & SqlKensakuMojiretsu & ")"
 
         db.Command.CommandText = SqlString
         db.Command.Parameters.Clear()

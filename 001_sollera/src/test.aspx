@@ -1,4 +1,4 @@
-<%@ Page Language="C#" AutoEventWireup="false" Inherits="sollera.test" %>
+<%@ Page Language="C#" AutoEventWireup="false" EnableEventValidation="false" Inherits="sollera.test" %>
 <html>
 <head><meta http-equiv="Content-Type" content="text/html; charset=utf-8"><title>テスト</title></head>
 <body>

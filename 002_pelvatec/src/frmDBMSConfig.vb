@@ -950,7 +950,7 @@ Public Class frmDBMSConfig
         Dim DbAccess As New DataBaseAccess( _
                     "Server=" & Me.txtDataSource.Text & " ;Port=" & Me.txtPort.Text & _
                      ";User Id=" & Me.txtUserName.Text & ";Password=" & Me.txtPassWord.Text & _
-                     ";Database=template1;Encoding=" & Encoding & ";")
+                     ";Database=" & Me.txtDataBaseName.Text & ";Encoding=" & Encoding & ";")
 
         'コマンドのクリア
         DbAccess.Command.CommandText = strVacuumSql

@@ -77,8 +77,10 @@ Public Class frmMenu
         ' time.
         Me.Hide()
         frmDBMSConfig.ShowDialog()
-        ' Showing the menu again raises Activated, which tests the connection again. This lets
-        ' changes made in the DBMS settings screen enable or disable the buttons right away.
+        ' The connection is tested again here (Activated is not raised on every platform when the
+        ' menu is shown again), so changes made in the DBMS settings screen enable or disable the
+        ' buttons right away.
+        frmMenu_Load(sender, e)
         Me.Show()
 
         Me.Cursor = Cursors.Default

@@ -67,7 +67,9 @@ Public Class frmTableEditor
     '[function]   一覧で追加・変更・削除した行を保存
     '[version]    1.0
     Private Sub btn登録更新_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn登録更新.Click
-        Dim strNow As String = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
+        Dim dtNow As DateTime = Now
+        Dim strNow As String = Format(dtNow, "yyyy/MM/dd HH:mm:ss.fff")
+        Dim intAdded As Integer = 0
 
         grdResult.BindingContext(dtTable).EndCurrentEdit()
 
@@ -78,7 +80,9 @@ Public Class frmTableEditor
                         dr("contents_code") = txtContents_code.Text
                         dr("seqno") = txtSeqno.Text
                     End If
-                    dr("touroku_nichiji") = strNow
+                    ' touroku_nichiji is part of some tables' keys, so each new row gets its own.
+                    dr("touroku_nichiji") = Format(dtNow.AddMilliseconds(intAdded), "yyyy/MM/dd HH:mm:ss.fff")
+                    intAdded += 1
                 End If
                 If dr.RowState = DataRowState.Added Or dr.RowState = DataRowState.Modified Then
                     dr("koushin_nichiji") = strNow
