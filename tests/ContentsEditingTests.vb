@@ -65,7 +65,7 @@ Public Class ContentsEditingTests
                 Assert.Empty(Dialogs.Run(Sub() d.btn登録.PerformClick()))
             Next
             Assert.Equal("1:はじめ:normal,2:問題:test,3:感想:test", Pages())
-            Assert.Matches("^\d{4}/\d\d/\d\d \d\d:\d\d:\d\d\.\d{3}$", Db.Scalar("SELECT touroku_nichiji FROM tbl_contents_detail WHERE seqno = 3"))
+            Assert.True(Db.IsNow(Db.Scalar("SELECT touroku_nichiji FROM tbl_contents_detail WHERE seqno = 3")))
 
             d.rdoShitsumonhyou.Checked = True
             Assert.Empty(Dialogs.Run(Sub() d.btn登録.PerformClick()))
@@ -75,6 +75,7 @@ Public Class ContentsEditingTests
             d.grdResult.CurrentRowIndex = 1
             Dialogs.Run(Sub() d.btnUp.PerformClick(), DialogResult.Yes)
             Assert.Equal("1:問題:test,2:はじめ:normal,3:感想:shitsumonhyou", Pages())
+            Assert.True(Db.IsNow(Db.Scalar("SELECT koushin_nichiji FROM tbl_contents_detail WHERE seqno = 1")))
             Dialogs.Run(Sub() d.btnDown.PerformClick(), DialogResult.Yes)
             Assert.Equal("1:はじめ:normal,2:問題:test,3:感想:shitsumonhyou", Pages())
 
@@ -83,7 +84,9 @@ Public Class ContentsEditingTests
             d.grdResult.CurrentRowIndex = 1
             Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.No)
             Assert.Equal(3L, Db.Scalar("SELECT count(*) FROM tbl_contents_detail"))
-            Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.Yes)
+            d.btn新規追加.PerformClick()
+            d.TabControl1.SelectedIndex = 0
+            Assert.Single(Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.Yes))
             Assert.Equal("1:はじめ:normal,3:感想:shitsumonhyou", Pages())
             Assert.Equal(0L, Db.Scalar("SELECT (SELECT count(*) FROM tbl_question) + (SELECT count(*) FROM tbl_shitsumonhyou)"))
         End Using
@@ -128,6 +131,28 @@ Public Class ContentsEditingTests
         Assert.Equal({"frmMondaiEditor:K1:1", "frmSeiseki2:K1:1", "frmShitsumonhyou:K1:2", "frmKaitouhyou2:K1:2"}, opened)
     End Sub
 
+    <Fact>
+    Public Sub EditorsReportALostDatabase()
+        Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '一', 'normal'), ('K1', 2, '二', 'normal')")
+        Db.Exec("INSERT INTO tbl_seiseki (contents_code, seqno, mondai_bangou, user_code) VALUES ('K1', 1, 1, 'U1')")
+        Dim saved = pelvatec.strConnectionString
+        Dim lost = Function(msgs As List(Of String)) msgs.Exists(Function(m) m.StartsWith("エラー発生|エラーが発生しました。"))
+        Using d = Detail("K1"), s = Page(New frmSeiseki2, "1")
+            pelvatec.strConnectionString = "Server=localhost;Port=1;User Id=postgres;Password=password;Database=nayutadb;"
+            Try
+                d.grdResult.CurrentRowIndex = 1
+                Assert.True(lost(Dialogs.Run(Sub() d.btnUp.PerformClick(), DialogResult.Yes)))
+                Assert.True(lost(Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.Yes)))
+                Assert.True(lost(Dialogs.Run(Sub() s.btn削除.PerformClick(), DialogResult.Yes)))
+                Assert.True(lost(Dialogs.Run(Sub() Page(New frmSeiseki2, "1").Dispose())))
+            Finally
+                pelvatec.strConnectionString = saved
+            End Try
+        End Using
+        Assert.Equal("1:一:normal,2:二:normal", Pages())
+        Assert.Equal(1L, Db.Scalar("SELECT count(*) FROM tbl_seiseki"))
+    End Sub
+
     Private Sub FillQuestion(ByVal m As frmMondaiEditor, ByVal bangou As String, ByVal tensu As String)
         m.txtMondai_bangou.Text = bangou
         m.txtMondai_seqno.Text = "1"
@@ -145,11 +170,13 @@ Public Class ContentsEditingTests
             FillQuestion(m, "1", "10")
             Assert.Empty(Dialogs.Run(Sub() m.btn登録.PerformClick()))
             Assert.Equal(10D, Db.Scalar("SELECT tensu FROM tbl_question WHERE contents_code = 'K1' AND seqno = 1 AND mondai_bangou = 1"))
+            Assert.True(Db.IsNow(Db.Scalar("SELECT touroku_nichiji FROM tbl_question")))
 
             m.txtTensu.Text = "20"
             Assert.Empty(Dialogs.Run(Sub() m.btn登録.PerformClick()))
             Assert.Equal(20D, Db.Scalar("SELECT tensu FROM tbl_question WHERE mondai_bangou = 1"))
 
+            m.btn新規追加.PerformClick()
             m.TabControl1.SelectedIndex = 0
             Dialogs.Run(Sub() m.btn削除.PerformClick(), DialogResult.Yes)
             Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_question"))
@@ -198,11 +225,22 @@ Public Class ContentsEditingTests
             Assert.Equal("U2:二郎", s.txtUser_code.Text & ":" & s.txtUser_name.Text)
             Assert.Empty(Dialogs.Run(Sub() s.btn登録.PerformClick()))
             Assert.Equal(80D, Db.Scalar("SELECT tensu FROM tbl_seiseki WHERE user_code = 'U2' AND contents_code = 'K1' AND seqno = 1 AND mondai_bangou = 1"))
+            Assert.True(Db.IsNow(Db.Scalar("SELECT touroku_nichiji FROM tbl_seiseki")))
 
             s.txtTensu.Text = "90"
             Assert.Empty(Dialogs.Run(Sub() s.btn登録.PerformClick()))
             Assert.Equal(90D, Db.Scalar("SELECT tensu FROM tbl_seiseki"))
 
+            s.btn新規追加.PerformClick()
+            s.txtMondai_bangou.Text = "2"
+            s.txtUser_code.Text = "U1"
+            s.txtKaisu.Text = "1"
+            s.txtTensu.Text = "1,000"
+            Assert.StartsWith("エラー発生|", Dialogs.Run(Sub() s.btn登録.PerformClick())(0))
+            Assert.True(s.txtMondai_bangou.Enabled)
+            Assert.Equal("2:U1:1,000", s.txtMondai_bangou.Text & ":" & s.txtUser_code.Text & ":" & s.txtTensu.Text)
+
+            s.btn新規追加.PerformClick()
             s.TabControl1.SelectedIndex = 0
             Dialogs.Run(Sub() s.btn削除.PerformClick(), DialogResult.Yes)
             Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_seiseki"))

@@ -40,4 +40,9 @@ Public Module Db
         Scalar(sql, values)
     End Sub
 
+    ' Whether a stored stamp (yyyy/MM/dd HH:mm:ss.fff, 24-hour clock) is within a minute of now.
+    Public Function IsNow(ByVal stamp As Object) As Boolean
+        Return Math.Abs((Date.ParseExact(stamp, "yyyy/MM/dd HH:mm:ss.fff", Globalization.CultureInfo.InvariantCulture) - Now).TotalMinutes) < 1
+    End Function
+
 End Module

@@ -16,7 +16,7 @@ Public Class ImportExportTests
         For Each t In {"tbl_contents_detail", "tbl_question", "tbl_seiseki"}
             Db.Exec("DELETE FROM " & t)
         Next
-        Db.Exec("INSERT INTO tbl_contents_detail VALUES ('E1', 1, '一', '説明', 'http://localhost/1.htm', 'normal', '著', 'a', '', '', 'a', '', ''), ('E1', 2, '二', '', '', 'test', '著', 'b', '', '', 'b', '', '')")
+        Db.Exec("INSERT INTO tbl_contents_detail VALUES ('E1', 1, '一', '説""明', 'http://localhost/1.htm', 'normal', '著', 'a', '', '', 'a', '', ''), ('E1', 2, '二', '', '', 'test', '著', 'b', '', '', 'b', '', '')")
         Db.Exec("INSERT INTO tbl_question VALUES ('E1', 2, 1, 1, '題', '文', 10, '正', 'a', 'b', 'c', 'd', '', '説明', 'x', '', '', 'x', '', ''), ('E1', 2, 2, 1, '題二', '文二', 5.5, '正', 'a', 'b', 'c', 'd', '', '', 'y', '', '', 'y', '', '')")
         Db.Exec("INSERT INTO tbl_seiseki VALUES ('E1', 2, 1, 'U1', 1, 80, 'x', '', '', 'x', '', ''), ('E1', 2, 1, 'U2', 2, 60, 'y', '', '', 'y', '', '')")
     End Sub
@@ -77,6 +77,35 @@ Public Class ImportExportTests
 
             IO.File.WriteAllLines(file, IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(932)).Select(Function(l) l.Substring(l.IndexOf(","c) + 1)), Text.Encoding.GetEncoding(932))
             Assert.StartsWith("ファイル読み込みエラー|項目 contents_code がありません。", Click(f, "btnImport", file)(0))
+
+            file = Path.Combine(Folder, "broken.xml")
+            IO.File.WriteAllText(file, "<NewDataSet><tbl_question>")
+            Assert.StartsWith("ファイル読み込みエラー|ファイルを読み込めません。", Click(f, "btnImport", file)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportOfCsvOnlyOrTextOnlyTakesThatFile()
+        Dim before = Rows("tbl_seiseki")
+        For Each kind In {"csv", "txt"}
+            Using f = Screen("tbl_seiseki")
+                Dim ds As dsNayutadb = Dialogs.Member(f, "dsnayutadb1")
+                Dim file = Path.Combine(Folder, "tbl_seiseki." & kind)
+                Click(f, "btnOutput", file)
+                Db.Exec("DELETE FROM tbl_seiseki")
+                Assert.Equal({"インポート完了|ＤＢにインポートしました。"}, Dialogs.RunWith(
+                    Sub() Call New ClassImportFile().ImportFile(f, ds.tbl_seiseki, "tbl_seiseki", Dialogs.Member(f, "StatusBar1"), "contents_code", "seqno", "mondai_bangou", "user_code", "", kind),
+                    Sub(d) Dialogs.ChooseFile(d, file)))
+                Assert.Equal(before, Rows("tbl_seiseki"))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ExportToAFileThatCannotBeWrittenSaysSo()
+        Using f = Screen("tbl_seiseki")
+            Assert.EndsWith("|ＣＳＶファイル出力に失敗しました。", Click(f, "btnOutput", "/proc/tbl_seiseki.csv")(0))
+            Assert.Equal(Cursors.Default, f.Cursor)
         End Using
     End Sub
 

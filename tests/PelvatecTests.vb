@@ -40,6 +40,16 @@ Public Class PelvatecTests
     End Sub
 
     <Fact>
+    Public Sub MailPhoneAndPostalChecksTakeTheWholeValue()
+        Assert.True(mdlPelvatec.IsValidEmail("taro.yamada@example.co.jp"))
+        Assert.False(mdlPelvatec.IsValidEmail("taro@example.jp と書く"))
+        Assert.True(mdlPelvatec.IsValidTel("03-1234-5678"))
+        Assert.False(mdlPelvatec.IsValidTel("03-1234-5678 内線"))
+        Assert.True(mdlPelvatec.IsValidYubin("123-4567"))
+        Assert.False(mdlPelvatec.IsValidYubin("〒1234567"))
+    End Sub
+
+    <Fact>
     Public Sub DbmsSavesConfigAndVacuums()
         Dim before = IO.File.ReadAllText("config.xml")
         Try

@@ -38,9 +38,9 @@ Public Class ClassImportFile
             Case "xls"  'エクセルファイルのみ
                 ofd.Filter = "エクセルファイル(*.xls)|*.xls"
             Case "csv"  'ＣＳＶファイルのみ
-                ofd.Filter = "ＣＳＶファイル(*.csv)"
+                ofd.Filter = "ＣＳＶファイル(*.csv)|*.csv"
             Case "txt"  'テキストファイルのみ
-                ofd.Filter = "テキストファイル(*.txt)"
+                ofd.Filter = "テキストファイル(*.txt)|*.txt"
             Case "xml"  'テキストファイルのみ
                 ofd.Filter = "ＸＭＬファイル(*.xml)|*.xml"
             Case Else   '全てのインポート対象ファイルを対象とする
@@ -334,9 +334,9 @@ Public Class ClassImportFile
 
         ' クエリー
         Sql = "" : Sql = Sql & "SELECT *"
-        ' strFile is used as the table name, so the file is read from the folder given in the
-        ' connection.
-        Sql = Sql & " FROM " & strFile
+        ' strFile is used as the table name, in brackets so that a name with a space or hyphen
+        ' still parses, so the file is read from the folder given in the connection.
+        Sql = Sql & " FROM [" & strFile & "]"
         CsvAccess.Command.CommandText = Sql
 
         Try
@@ -424,7 +424,7 @@ Public Class ClassImportFile
             ' データセットのテーブル構造定義と制約の定義
             sb.Panels(0).Text = "データセットに書込中です。しばらくお待ち下さい..."
             Sql = "" : Sql = Sql & "SELECT *"
-            Sql = Sql & " FROM " & strFile
+            Sql = Sql & " FROM [" & strFile & "]"
             CsvAccess.DataAdapter.SelectCommand.CommandText = Sql
             CsvAccess.DataAdapter.Fill(DataSet_Table)
 
@@ -474,7 +474,13 @@ Public Class ClassImportFile
 
         ' XML読み込み
         xdm.XmlResolver = Nothing
-        xdm.Load(FullPathFileName)
+        Try
+            xdm.Load(FullPathFileName)
+        Catch ex As Exception
+            MsgBox("ファイルを読み込めません。" & vbCrLf & _
+                            "ファイル形式に不備がある可能性があります。", 16, "ファイル読み込みエラー")
+            Exit Sub
+        End Try
         ' Every element named TableName anywhere in the document counts as one row. Its child
         ' elements, named like the DataSet_Table columns, hold the values.
         xln = xdm.GetElementsByTagName(TableName)

@@ -178,7 +178,8 @@ Public Class ClassOutputFile
         Catch ex As Exception
             ws = Nothing
             wb = Nothing
-            If Not app Is Nothing Then app.quit
+            ' Alerts are switched off first, so Quit does not stop on a prompt to save the workbook.
+            If Not app Is Nothing Then app.DisplayAlerts = False : app.quit
             app = Nothing
             System.GC.Collect()
             MsgBox("エラーが発生しました。" & vbCrLf & "処理が完了していない可能性があります。" & vbCrLf & vbCrLf & _
@@ -196,20 +197,22 @@ Public Class ClassOutputFile
                           ByVal DataSet_Table As Object, _
                           ByVal sb As System.Windows.Forms.StatusBar)
 
-        ' Code page 932 is Shift_JIS. The writer is opened before the Try, so a failure to open
-        ' the file reaches the caller and does not show the message below.
-        Dim sw As New System.IO.StreamWriter(FullPathFileName, False, System.Text.Encoding.GetEncoding(932))
+        ' Code page 932 is Shift_JIS. The writer is opened inside the Try, so a failure to open
+        ' the file shows the message below.
+        Dim sw As System.IO.StreamWriter = Nothing
         Dim printData As String = ""
         Dim dataRow As String = ""
         Dim i, j As Integer
 
         Try
+            sw = New System.IO.StreamWriter(FullPathFileName, False, System.Text.Encoding.GetEncoding(932))
             printData = ""
             'カラムの名前を出力
             For i = 0 To DataSet_Table.Columns.Count - 1
                 sb.Panels(0).Text = "出力しています。しばらくお待ち下さい..."
                 sb.Panels(1).Text = Now
-                printData = printData & DataSet_Table.Columns(i).ColumnName & ","
+                ' Binary columns are left out here as in the data rows below.
+                If LCase(DataSet_Table.Columns(i).DataType.Name) <> "byte[]" Then printData = printData & DataSet_Table.Columns(i).ColumnName & ","
             Next
             printData = Microsoft.VisualBasic.Left(printData, Len(printData) - 1)
             sw.WriteLine(printData)
@@ -227,7 +230,7 @@ Public Class ClassOutputFile
                             '何もしない
                         Case Else
                             dataRow = dataRow & _
-                                      """" & Trim(DataSet_Table.Item(i).Item(j) & "") & ""","
+                                      """" & Replace(Trim(DataSet_Table.Item(i).Item(j) & ""), """", """""") & ""","
                     End Select
                 Next
                 dataRow = Microsoft.VisualBasic.Left(dataRow, Len(dataRow) - 1)
@@ -236,6 +239,7 @@ Public Class ClassOutputFile
             sw.Close()
 
         Catch ex As Exception
+            If Not sw Is Nothing Then sw.Close()
             MsgBox("ＣＳＶファイル出力に失敗しました。")
         End Try
         

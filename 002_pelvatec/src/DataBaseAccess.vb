@@ -15,17 +15,18 @@ Public Class DataBaseAccess
 		Command.Connection = Connection
 
 		'Create DataAdapter
+		DataAdapter = New NpgsqlDataAdapter("SET CLIENT_ENCODING TO 'SJIS';", ConnectionString)
+		DataAdapter.SelectCommand.Connection.ConnectionString = ConnectionString
 		Try
 			Command.CommandText = "SET CLIENT_ENCODING TO 'SJIS';"
 			' SET only affects the session it runs on, so the connection must be open first.
 			Connection.Open()
 			Command.ExecuteNonQuery()
 			Connection.Close()
-			DataAdapter = New NpgsqlDataAdapter("SET CLIENT_ENCODING TO 'SJIS';", ConnectionString)
-			DataAdapter.SelectCommand.Connection.ConnectionString = ConnectionString
 		Catch ex As Exception
-			' On any failure the object is returned with DataAdapter left as Nothing and
-			' parameters not cleared.
+			' On any failure the connection is closed again and the object is returned with its
+			' DataAdapter, so the caller's own query reports the error.
+			Connection.Close()
 			Exit Sub
 		End Try
 

@@ -201,7 +201,7 @@ Partial Public Class frmContentsEditorDetail
         If grdResult.CurrentRowIndex < 0 Then Exit Sub
 
         ' 選択中の行をひとつ後に移動
-        If grdResult.CurrentRowIndex < dsnayutadb1.tbl_contents_detail.Count - 1 Then
+        If grdResult.CurrentRowIndex < BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Count - 1 Then
             ' The upper bound is the last row index, so the cursor never moves past the end.
             grdResult.CurrentRowIndex += 1
         Else
@@ -219,10 +219,10 @@ Partial Public Class frmContentsEditorDetail
         If grdResult.CurrentRowIndex < 0 Then Exit Sub
 
         ' 選択中の行を最後にする
-        If grdResult.CurrentRowIndex <> dsnayutadb1.tbl_contents_detail.Count - 1 Then
+        If grdResult.CurrentRowIndex <> BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Count - 1 Then
             ' This jumps straight to the last row, using the same Count - 1 bound as the next
             ' button.
-            grdResult.CurrentRowIndex = dsnayutadb1.tbl_contents_detail.Count - 1
+            grdResult.CurrentRowIndex = BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Count - 1
         Else
             ' 既に最後にいた場合は画面の再描画処理を行う
             grdResult_CurrentCellChanged(sender, e)
@@ -258,7 +258,7 @@ Partial Public Class frmContentsEditorDetail
         row_no = grdResult.CurrentRowIndex
         ' On an empty grid -1 >= Count - 1 is also true, because both sides are -1, so no swap is
         ' attempted.
-        If row_no >= dsnayutadb1.tbl_contents_detail.Count - 1 Then
+        If row_no >= BindingContext.Item(dsnayutadb1, "tbl_contents_detail").Count - 1 Then
             Exit Sub
         End If
 
@@ -476,9 +476,10 @@ Partial Public Class frmContentsEditorDetail
             row_selectNew.Item("touroku_nichiji") = touroku_nichijiOld
             row_selectNew.Item("tourokusya_code") = tourokusya_codeOld
             row_selectNew.Item("tourokusya_name") = tourokusya_nameOld
-            row_selectNew.Item("koushin_nichiji") = koushin_nichijiOld
-            row_selectNew.Item("koushinsya_code") = koushinsya_codeOld
-            row_selectNew.Item("koushinsya_name") = koushinsya_nameOld
+            ' The moved item carries the stamp the first statement wrote.
+            row_selectNew.Item("koushin_nichiji") = strUpdate
+            row_selectNew.Item("koushinsya_code") = ""
+            row_selectNew.Item("koushinsya_name") = ""
             ' After the neighbour row is rewritten, the cursor steps back to the originally
             ' selected row so that row can be rewritten with the neighbour's values.
             If UpDown = "UP" Then
@@ -513,7 +514,7 @@ Partial Public Class frmContentsEditorDetail
             End If
 
         Catch ex As Exception
-            da.Command.Transaction.Rollback()
+            If Not da.Command.Transaction Is Nothing Then da.Command.Transaction.Rollback()
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & CStr(Err.Number) & ":" & Err.Description, vbOKOnly + vbExclamation, "エラー発生")
         Finally
             da.Close()
@@ -589,10 +590,10 @@ Partial Public Class frmContentsEditorDetail
             strSQL &= "   AND seqno         = @seqno"
             da.Command.CommandText = strSQL
             da.Command.Parameters.Clear()
-            ' The key comes from the detail text boxes, not from row_select. It matches the
-            ' selected row only because CurrentCellChanged filled those boxes from it.
+            ' The seqno comes from row_select, the grid's current row that is removed below, not
+            ' from the detail box, which 新規追加 clears and the user may edit.
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = row_select.Item("seqno")
             da.Command.ExecuteNonQuery()
 
             strSQL = ""
@@ -602,7 +603,7 @@ Partial Public Class frmContentsEditorDetail
             da.Command.CommandText = strSQL
             da.Command.Parameters.Clear()
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = row_select.Item("seqno")
             da.Command.ExecuteNonQuery()
 
             strSQL = ""
@@ -612,17 +613,17 @@ Partial Public Class frmContentsEditorDetail
             da.Command.CommandText = strSQL
             da.Command.Parameters.Clear()
             da.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
+            da.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = row_select.Item("seqno")
             da.Command.ExecuteNonQuery()
-
-            ' SQL実行後に、画面の行を削除する
-            row_select.Delete()
 
             ' トランザクションコミット
             da.Command.Transaction.Commit()
 
+            ' コミット後に、画面の行を削除する
+            row_select.Delete()
+
         Catch ex As Exception
-            da.Command.Transaction.Rollback()
+            If Not da.Command.Transaction Is Nothing Then da.Command.Transaction.Rollback()
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & CStr(Err.Number) & ":" & Err.Description, vbOKOnly + vbExclamation, "エラー発生")
         Finally
             da.Close()

@@ -130,6 +130,7 @@ Public Class frmDBMSConfig
             'データベースにコネクション
             DbAccess.Connection.Open()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("データベースとの接続に失敗しました。" & ControlChars.CrLf & ControlChars.CrLf & Err.Description, MsgBoxStyle.Exclamation, "ＤＢ接続失敗")
             Exit Sub
         Finally
@@ -163,7 +164,7 @@ Public Class frmDBMSConfig
                 '再作成
                 If Answer = MsgBoxResult.Yes Then
                     ' The existing database is kept. Only its tables are dropped and recreated.
-                    Call CreateTable()
+                    If CreateTable() = False Then Exit Sub
                     'ステータスバーへの表示
                     StatusBar1.Panels(0).Text = ""
                     Me.Cursor = Cursors.Default
@@ -183,6 +184,7 @@ Public Class frmDBMSConfig
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & ControlChars.CrLf & ControlChars.CrLf & Err.Number & ":" & Err.Description, MsgBoxStyle.Exclamation, "エラー発生")
             Exit Sub
         Finally
@@ -231,7 +233,7 @@ Public Class frmDBMSConfig
         End Try
 
         'テーブルの作成
-        Call CreateTable()
+        If CreateTable() = False Then Exit Sub
 
         'ステータスバーへの表示
         StatusBar1.Panels(0).Text = ""
@@ -242,9 +244,9 @@ Public Class frmDBMSConfig
     '-------------------------------------------------------------------------------
     '　機能：テーブル作成処理
     '　引数：なし
-    '　戻値：なし
+    '　戻値：作成できた場合は True（失敗はメッセージ表示済）
     '-------------------------------------------------------------------------------
-    Private Sub CreateTable()
+    Private Function CreateTable() As Boolean
 
         '処理中マウスカーソル、ステータスバーへの表示
         Me.Cursor = Cursors.WaitCursor
@@ -784,6 +786,7 @@ Public Class frmDBMSConfig
             DbAccess.Command.Parameters.Clear()
             'ＳＱＬの発行
             DbAccess.Command.ExecuteNonQuery()
+            CreateTable = True
 
         Catch ex As Exception
             MsgBox("テーブルの作成に失敗しました。" & ControlChars.CrLf & ControlChars.CrLf & Err.Number & Err.Description, MsgBoxStyle.Exclamation, "テーブル作成失敗")
@@ -795,7 +798,7 @@ Public Class frmDBMSConfig
         'ステータスバーへの表示
         StatusBar1.Panels(0).Text = ""
         Me.Cursor = Cursors.Default
-    End Sub
+    End Function
 
     '-------------------------------------------------------------------------------
     '　機能：接続テストボタンのクリック処理

@@ -216,7 +216,7 @@ Partial Public Class frmMondaiEditor
         End If
 
         ' 最終行か判定する
-        If grdResult.CurrentRowIndex < dsnayutadb1.tbl_question.Count - 1 Then
+        If grdResult.CurrentRowIndex < Me.BindingContext(dsnayutadb1, "tbl_question").Count - 1 Then
 
             ' 次の行の項目をセットする
             grdResult.CurrentRowIndex += 1
@@ -240,10 +240,10 @@ Partial Public Class frmMondaiEditor
         End If
 
         ' 最終行か判定する
-        If grdResult.CurrentRowIndex <> dsnayutadb1.tbl_question.Count - 1 Then
+        If grdResult.CurrentRowIndex <> Me.BindingContext(dsnayutadb1, "tbl_question").Count - 1 Then
 
             ' 最終行の項目をセットする
-            grdResult.CurrentRowIndex = dsnayutadb1.tbl_question.Count - 1
+            grdResult.CurrentRowIndex = Me.BindingContext(dsnayutadb1, "tbl_question").Count - 1
 
         Else
 
@@ -284,9 +284,9 @@ Partial Public Class frmMondaiEditor
     End Sub
 
     ''' <summary>
-    ''' The delete keys come from the detail text boxes, not from the grid row, so they must still
-    ''' show the current row. The database row is deleted first, then the DataSet row, then the
-    ''' transaction commits. If the SQL fails, the DataSet row stays.
+    ''' The question keys come from the grid's current row, not from the detail boxes, which
+    ''' 新規追加 clears. The database row is deleted first, the transaction commits, then the
+    ''' DataSet row is deleted. If the SQL or the commit fails, the DataSet row stays.
     ''' </summary>
     Private Sub btn削除_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn削除.Click
 
@@ -339,17 +339,17 @@ Partial Public Class frmMondaiEditor
             dba.Command.Parameters.Clear()
             dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
             dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtSeqno.Text
-            dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
-            dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtMondai_seqno.Text
+            dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = rowView.Item("mondai_bangou")
+            dba.Command.Parameters.Add("@mondai_seqno", NpgsqlTypes.NpgsqlDbType.Unknown).Value = rowView.Item("mondai_seqno")
             ' The affected-row count is not checked: if no row matches these four keys, the
             ' DataSet row is still removed and the transaction still commits.
             dba.Command.ExecuteNonQuery()
 
-            ' DataSet上の削除
-            rowView.Delete()
-
             ' トランザクション終了(コミット)
             dba.Command.Transaction.Commit()
+
+            ' DataSet上の削除
+            rowView.Delete()
 
         Catch Exp As Exception
 

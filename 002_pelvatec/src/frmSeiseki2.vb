@@ -189,7 +189,7 @@ Partial Public Class frmSeiseki2
 
         If grdResult.CurrentRowIndex < 0 Then Exit Sub
 
-        If grdResult.CurrentRowIndex < dsnayutadb1.tbl_seiseki.Count - 1 Then
+        If grdResult.CurrentRowIndex < BindingContext(dsnayutadb1, "tbl_seiseki").Count - 1 Then
             grdResult.CurrentRowIndex += 1
         Else
             ' Same idea at the last row.
@@ -202,8 +202,8 @@ Partial Public Class frmSeiseki2
 
         If grdResult.CurrentRowIndex < 0 Then Exit Sub
 
-        If grdResult.CurrentRowIndex <> dsnayutadb1.tbl_seiseki.Count - 1 Then
-            grdResult.CurrentRowIndex = dsnayutadb1.tbl_seiseki.Count - 1
+        If grdResult.CurrentRowIndex <> BindingContext(dsnayutadb1, "tbl_seiseki").Count - 1 Then
+            grdResult.CurrentRowIndex = BindingContext(dsnayutadb1, "tbl_seiseki").Count - 1
         Else
             ' Same idea at the last row.
             Call grdResult_CurrentCellChanged(sender, e)
@@ -273,22 +273,22 @@ Partial Public Class frmSeiseki2
             objDBAccess.Command.CommandText = strSQL
             objDBAccess.Command.Parameters.Clear()
 
-            ' The key comes from the detail boxes, which grdResult_CurrentCellChanged filled from
-            ' the current row. They must still match dvRow for the same row to go in both places.
+            ' The question number and user come from dvRow, the row removed below, not from the
+            ' detail boxes, which 新規追加 clears and the user may type into.
             objDBAccess.Command.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = txtContents_code.Text
             objDBAccess.Command.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = txtSeqno.Text
-            objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Unknown).Value = txtMondai_bangou.Text
-            objDBAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
+            objDBAccess.Command.Parameters.Add("@mondai_bangou", NpgsqlDbType.Unknown).Value = dvRow.Item("mondai_bangou")
+            objDBAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = dvRow.Item("user_code")
 
             objDBAccess.Command.ExecuteNonQuery()
-            ' Removing the row locally keeps the grid in step without reloading.
-            dvRow.Delete()
 
             objDBAccess.Command.Transaction.Commit()
+            ' Removing the row locally after the commit keeps the grid in step without reloading.
+            dvRow.Delete()
 
         Catch ex As Exception
 
-            objDBAccess.Command.Transaction.Rollback()
+            If Not objDBAccess.Command.Transaction Is Nothing Then objDBAccess.Command.Transaction.Rollback()
 
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & Err.Number & ":" & Err.Description, _
                     MsgBoxStyle.Exclamation, "エラー発生")
@@ -529,9 +529,8 @@ Partial Public Class frmSeiseki2
 
         Try
 
-            ' On insert the same stamp goes into both the registration and update columns. hh is
-            ' the 12-hour clock with no AM/PM mark, so a time of 14:05:09.123 is written as
-            ' 02:05:09.123.
+            ' On insert the same stamp goes into both the registration and update columns. HH is
+            ' the 24-hour clock, so a time of 14:05:09.123 is written as 14:05:09.123.
             strNowDateTime = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
             objDBAccess.Connection.Open()
@@ -722,10 +721,15 @@ Partial Public Class frmSeiseki2
 
         Catch ex As Exception
 
-            objDBAccess.Command.Transaction.Rollback()
+            If Not objDBAccess.Command.Transaction Is Nothing Then objDBAccess.Command.Transaction.Rollback()
 
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & Err.Number & ":" & Err.Description, _
                     MsgBoxStyle.Exclamation, "エラー発生")
+
+            ' The typed details stay on screen, not reloaded from the current grid row.
+            StatusBar1.Panels.Item(0).Text = ""
+            Me.Cursor = Cursors.Default
+            Exit Sub
 
         Finally
 

@@ -221,7 +221,7 @@ Public Class frmUserKensaku
                      btn検索.Leave, _
                      btnクリア.Leave, _
                      btnMoveFirst.Leave, _
-                     btnMoveLast.Leave, btnMoveNext.Leave, btnMovePrev.Leave, btn選択.Leave, txtKensaku1.GotFocus, txtKensaku2.GotFocus
+                     btnMoveLast.Leave, btnMoveNext.Leave, btnMovePrev.Leave, btn選択.Leave, txtKensaku1.Leave, txtKensaku2.Leave
         ' Late-bound call, so every handled control needs a Text property.
         sender.text = Trim(sender.text)
         StatusBar1.Panels(0).Text = ""

@@ -575,7 +575,7 @@ Module mdlPelvatec
         ' Return true if strIn is in valid e-mail format.
 
         Return Regex.IsMatch(strIn,
-           "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*")
+           "^\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*$")
 
     End Function
 
@@ -611,7 +611,7 @@ Module mdlPelvatec
 
         ' Return true if strIn is in valid phone number format.
         Return Regex.IsMatch(strIn,
-           "(0\d{1,4}-|\(0\d{1,4}\) ?)?\d{1,4}-\d{4}")
+           "^(0\d{1,4}-|\(0\d{1,4}\) ?)?\d{1,4}-\d{4}$")
 
     End Function
 
@@ -622,7 +622,7 @@ Module mdlPelvatec
 
         ' Return true if strIn is in valid postal code format.
         Return Regex.IsMatch(strIn,
-           "\d{3}(-(\d{4}|\d{2}))?")
+           "^\d{3}(-(\d{4}|\d{2}))?$")
 
     End Function
 
