@@ -116,7 +116,12 @@ Public Class BbsTests
     <Fact>
     Public Sub DeleteNeedsThePostsPassword()
         Thread(1, "縄文")
+        Thread(2, "弥生")
+        Db.Exec("UPDATE tbl_bbs SET password = NULL WHERE hatsugen_no = 2")
         Dim b As New Browser
+        b.Get("bbsdel.aspx?contents_code=B1&hatsugen_no=2&henshin_no=0")
+        Assert.Contains("パスワードが違います。", b.Post("bbsdel.aspx?contents_code=B1&hatsugen_no=2&henshin_no=0", "txtPassword", "pass", "btnSakujo", "削除"))
+        Db.Exec("DELETE FROM tbl_bbs WHERE hatsugen_no = 2")
         Dim page = "bbsdel.aspx?contents_code=B1&hatsugen_no=1&henshin_no=0"
         b.Get(page)
         Assert.Contains("パスワードが違います。", b.Post(page, "txtPassword", "nopass", "btnSakujo", "削除"))
@@ -124,6 +129,30 @@ Public Class BbsTests
         b.Get(page)
         Assert.Contains("上記内容を、削除しました。", b.Post(page, "txtPassword", "pass", "btnSakujo", "削除"))
         Assert.Equal(0L, Db.Scalar("SELECT count(*) FROM tbl_bbs"))
+    End Sub
+
+    <Fact>
+    Public Sub PagesKeepAContentsCodeWithAnAmpersand()
+        Db.Exec("DELETE FROM tbl_contents_header WHERE contents_code = 'R&D'")
+        Db.Exec("INSERT INTO tbl_contents_header (contents_code, contents_name) VALUES ('R&D', '研究')")
+        Dim b As New Browser
+        Dim back = "<a href='bbs.aspx?contents_code=R%26D'>戻る</a>"
+        b.Get("bbstoukou.aspx?contents_code=R%26D")
+        Assert.Contains(back, b.Post("bbstoukou.aspx?contents_code=R%26D", "txtTitle", "縄文", "txtNaiyou", "本文", "txtPassword", "pass", "txtPassword_kakunin", "pass", "btnToukou", "投稿"))
+        Dim page = "bbshenshin.aspx?contents_code=R%26D&hatsugen_no=1&henshin_no=0"
+        b.Get(page)
+        Assert.Contains(back, b.Post(page, "txtNaiyou", "返信です", "txtPassword", "pass", "txtPassword_kakunin", "pass", "btnHenshinToukou", "返信"))
+        Assert.Equal("R&D:1:0,R&D:1:1", Db.Scalar("SELECT string_agg(contents_code || ':' || hatsugen_no || ':' || henshin_no, ',' ORDER BY henshin_no) FROM tbl_bbs"))
+
+        page = "bbsmail.aspx?contents_code=R%26D&hatsugen_no=1"
+        b.Get(page)
+        Assert.Contains(back, b.Post(page, "txtMail", "saburo@example.jp", "txtMail_kakunin", "saburo@example.jp", "txtPassword", "mp", "txtPassword_kakunin", "mp", "btnToukou", "x"))
+        Assert.Equal("R&D", Db.Scalar("SELECT contents_code FROM tbl_bbsmail"))
+
+        page = "bbsdel.aspx?contents_code=R%26D&hatsugen_no=1&henshin_no=0"
+        b.Get(page)
+        Assert.Contains(back, b.Post(page, "txtPassword", "pass", "btnSakujo", "削除"))
+        Assert.Equal(1L, Db.Scalar("SELECT count(*) FROM tbl_bbs"))
     End Sub
 
     <Fact>

@@ -179,13 +179,13 @@ Module Module1
         objDB.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = SEQNO
         objDB.Command.Parameters.Add("@shitsumon_bangou", NpgsqlTypes.NpgsqlDbType.Varchar).Value = SHITSUMON_BANGOU
 
-        Dim wstr As String
+        Dim wstr As String = ""
         'SQL文を実行
         Try
             objDB.Connection.Open()
             objDB.DataReader = objDB.Command.ExecuteReader()
             If objDB.DataReader.Read() Then
-                wstr = Trim(objDB.DataReader("shitsumon_naiyou"))
+                wstr = Trim(objDB.DataReader("shitsumon_naiyou") & "")
             End If
 
         Catch ex As Exception
@@ -193,8 +193,8 @@ Module Module1
         Finally
             objDB.Close()
         End Try
-        ' When no row matches or the query fails, wstr is never assigned and Nothing is returned.
-        ' The other name lookups return an empty string in those cases.
+        ' When no row matches or the query fails, wstr keeps its empty start, as in the other
+        ' name lookups.
         Return wstr
     End Function
 

@@ -91,9 +91,8 @@ Public Class bbs
 
                 If lngCount = 1 Then
                     HatsugenNoSaiShoki = CType(db.DataReader("hatsugen_no"), Long)
-                Else
-                    HatsugenNoSaiKoukyuu = CType(db.DataReader("hatsugen_no"), Long)
                 End If
+                HatsugenNoSaiKoukyuu = CType(db.DataReader("hatsugen_no"), Long)
 
                 Response.Write("<hr>")
                 Response.Write("<font size='+1' color='blue'><b>" & db.DataReader("title") & "</b></font><br>")

@@ -97,7 +97,7 @@ Public Class bbsdel
             End If
 
             'URLの内容を画面に表示する
-            txtContents_code.Text = Server.HtmlEncode(Trim(Request.QueryString("contents_code")))
+            txtContents_code.Text = Trim(Request.QueryString("contents_code"))
             txtHatsugen_no.Text = Server.HtmlEncode(Trim(Request.QueryString("hatsugen_no")))
             txtHenshin_no.Text = Server.HtmlEncode(Trim(Request.QueryString("henshin_no")))
 
@@ -200,10 +200,12 @@ Public Class bbsdel
             Else
                 '該当するKeyが存在しない場合
                 lblMessage.Text = "エラー：ＤＢに存在しません。"
+                args.IsValid = False
             End If
 
         Catch ex As Exception
             lblMessage.Text = Err.Number & ":" & Err.Description
+            args.IsValid = False
         Finally
             [MyClass].Close()
         End Try
@@ -274,7 +276,7 @@ Public Class bbsdel
 
         Catch ex As Exception
             'エラーの時はロールバック
-            [MyClass].Command.Transaction.Rollback()
+            If Not [MyClass].Command.Transaction Is Nothing Then [MyClass].Command.Transaction.Rollback()
             lblMessage.Text = "データベース削除中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description
             Exit Sub
         Finally
@@ -289,8 +291,8 @@ Public Class bbsdel
         txtPassword.Enabled = False
         btnSakujo.Visible = False
 
-        lblDescription.Text = "下記内容を、削除しました。<br><a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
-        lblMessage.Text = "上記内容を、削除しました。<br><a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
+        lblDescription.Text = "下記内容を、削除しました。<br><a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
+        lblMessage.Text = "上記内容を、削除しました。<br><a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
 
     End Sub
 #End Region

@@ -61,7 +61,7 @@ Public Class bbshenshin
         End If
 
         'テキストセット
-        Me.txtContents_code.Text = Server.HtmlEncode(Trim(Request.QueryString("contents_code")))
+        Me.txtContents_code.Text = Trim(Request.QueryString("contents_code"))
         Me.txtHatsugen_no.Text = Server.HtmlEncode(Trim(Request.QueryString("hatsugen_no")))
         Me.txtHenshin_no.Text = Server.HtmlEncode(Trim(Request.QueryString("henshin_no")))
 
@@ -212,11 +212,6 @@ Public Class bbshenshin
             dba.Command.Transaction = dba.Connection.BeginTransaction()
             dba.Command.ExecuteNonQuery()
 
-            '知らせメールスレッド開始
-            Dim thrd As System.Threading.Thread
-            thrd = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf Me.MailSoushin))
-            thrd.Start()
-
             'お知らせメール
             If Me.txtMail.Text <> "" Then
 
@@ -270,9 +265,14 @@ Public Class bbshenshin
             'コミット
             dba.Command.Transaction.Commit()
 
+            '知らせメールスレッド開始（コミット後）
+            Dim thrd As System.Threading.Thread
+            thrd = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf Me.MailSoushin))
+            thrd.Start()
+
         Catch ex3 As Exception
             'エラー(ロールバック)
-            dba.Command.Transaction.Rollback()
+            If Not dba.Command.Transaction Is Nothing Then dba.Command.Transaction.Rollback()
 
             'メッセージ
             Me.lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" & CStr(Err.Number) & ":" & Err.Description
@@ -295,8 +295,8 @@ Public Class bbshenshin
         Me.txtMail_kakunin.Enabled = False
         Me.btnHenshinToukou.Visible = False
 
-        Me.lblDescription.Text = "下記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" & Me.txtContents_code.Text & "'>戻る</a>"
-        Me.lblMessage.Text = "上記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" & Me.txtContents_code.Text & "'>戻る</a>"
+        Me.lblDescription.Text = "下記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(Me.txtContents_code.Text)) & "'>戻る</a>"
+        Me.lblMessage.Text = "上記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(Me.txtContents_code.Text)) & "'>戻る</a>"
 
     End Sub
 
@@ -361,7 +361,7 @@ Public Class bbshenshin
 
                 Msg.Body += "ユーザコード　　：" & strUserCode & "<br>"
                 Msg.Body += "ユーザ名　　　　：" & strUserName & " 様<br><br>"
-                Msg.Body += "コンテンツコード：" & txtContents_code.Text & "<br>"
+                Msg.Body += "コンテンツコード：" & System.Web.HttpUtility.HtmlEncode(txtContents_code.Text) & "<br>"
                 Msg.Body += "コンテンツ名　　：" & txtContents_name.Text & "<br>"
                 Msg.Body += "発言番号　　　　：" & txtHatsugen_no.Text & "<br>"
                 Msg.Body += "タイトル　　　　：" & txtTitle.Text & "<br><br>"

@@ -78,7 +78,7 @@ Public Class bbsmail
             Exit Sub
         End If
 
-        txtContents_code.Text = Server.HtmlEncode(Trim(Request.QueryString("contents_code")))
+        txtContents_code.Text = Trim(Request.QueryString("contents_code"))
         txtHatsugen_no.Text = Server.HtmlEncode(Trim(Request.QueryString("hatsugen_no")))
 
         '***************************************************************
@@ -215,7 +215,7 @@ Public Class bbsmail
 
         Catch ex As Exception
             'データベースロールバック
-            oDataBaseAccess.Command.Transaction.Rollback()
+            If Not oDataBaseAccess.Command.Transaction Is Nothing Then oDataBaseAccess.Command.Transaction.Rollback()
 
             lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description
             Exit Sub
@@ -237,10 +237,10 @@ SkipInsert:
         btnKaijo.Visible = False
 
         lblDescription.Text = "下記内容で、正常に登録されました。<br>" & _
-         "<a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
+         "<a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
 
         lblMessage.Text = "上記内容で、正常に登録されました。<br>" & _
-         "<a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
+         "<a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
 
     End Sub
 
@@ -348,7 +348,7 @@ SkipInsert:
 
         Catch ex As Exception
             'データベースロールバック
-            oDataBaseAccess.Command.Transaction.Rollback()
+            If Not oDataBaseAccess.Command.Transaction Is Nothing Then oDataBaseAccess.Command.Transaction.Rollback()
 
             lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description
             Exit Sub
@@ -369,10 +369,10 @@ SkipInsert:
         btnKaijo.Visible = False
 
         lblDescription.Text = "下記内容で、正常に解除されました。<br>" & _
-         "<a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
+         "<a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
 
         lblMessage.Text = "上記内容で、正常に解除されました。<br>" & _
-         "<a href='bbs.aspx?contents_code=" & txtContents_code.Text & "'>戻る</a>"
+         "<a href='bbs.aspx?contents_code=" & Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) & "'>戻る</a>"
 
     End Sub
 

@@ -45,7 +45,7 @@ Public Class bbstoukou
             Exit Sub
         End If
 
-        txtContents_code.Text = Server.HtmlEncode(Request.QueryString("contents_code"))
+        txtContents_code.Text = Request.QueryString("contents_code")
         txtContents_name.Text = GetContents_name_Header((txtContents_code.Text))
 
         btnToukou.Attributes.Add("onclick", "return confirm('この内容で登録しても宜しいですか？');")
@@ -215,7 +215,7 @@ Public Class bbstoukou
             objDB.Command.Transaction.Commit()
 
         Catch ex As Exception
-            objDB.Command.Transaction.Rollback()
+            If Not objDB.Command.Transaction Is Nothing Then objDB.Command.Transaction.Rollback()
             lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description
             Exit Sub
         Finally
@@ -233,8 +233,8 @@ Public Class bbstoukou
         txtMail_kakunin.Enabled = False
         btnToukou.Visible = False
 
-        lblDescription.Text = "下記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" + txtContents_code.Text + "'>戻る</a>"
-        lblMessage.Text = "上記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" + txtContents_code.Text + "'>戻る</a>"
+        lblDescription.Text = "下記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" + Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) + "'>戻る</a>"
+        lblMessage.Text = "上記内容で、正常に登録されました。<br><a href='bbs.aspx?contents_code=" + Server.HtmlEncode(Server.UrlEncode(txtContents_code.Text)) + "'>戻る</a>"
     End Sub
 
     Private Sub custvPassword_ServerValidate(ByVal source As System.Object, ByVal args As System.Web.UI.WebControls.ServerValidateEventArgs) Handles custvPassword.ServerValidate

@@ -103,7 +103,7 @@ Public Class shitsumonhyoutouroku
             DB.Command.ExecuteNonQuery()
             DB.Command.Transaction.Commit()
         Catch Exp As Exception
-            DB.Command.Transaction.Rollback()
+            If Not DB.Command.Transaction Is Nothing Then DB.Command.Transaction.Rollback()
             Response.Write(Err.Number & ":" & Err.Description)
         Finally
             DB.Close()

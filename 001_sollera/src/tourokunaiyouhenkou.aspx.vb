@@ -157,7 +157,7 @@ Public Class usertourokunaiyouhenkou
 
         Catch ex As Exception
             'ロールバック
-            objDataBase.Command.Transaction.Rollback()
+            If Not objDataBase.Command.Transaction Is Nothing Then objDataBase.Command.Transaction.Rollback()
 
             '登録エラー
             Me.lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description

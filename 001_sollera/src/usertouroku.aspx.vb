@@ -114,7 +114,7 @@ Public Class usertouroku
             DataBaseAccess.Command.ExecuteNonQuery()
             DataBaseAccess.Command.Transaction.Commit()
         Catch ex As Exception
-            DataBaseAccess.Command.Transaction.Rollback()
+            If Not DataBaseAccess.Command.Transaction Is Nothing Then DataBaseAccess.Command.Transaction.Rollback()
             lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" + CStr(Err().Number) + ":" + Err().Description
             Return
         Finally
