@@ -303,7 +303,9 @@ Public Class bbs
                     SqlString = SqlString & "   AND hatsugen_no IN (SELECT DISTINCT hatsugen_no FROM tbl_bbs WHERE contents_code = @contents_code " & SqlKensakuMojiretsu & ")"
                     SqlString = SqlString & " ORDER BY hatsugen_no DESC, henshin_no ASC"
                     SqlString = SqlString & " LIMIT " & ConfigurationSettings.AppSettings("bbs_page_count")
-                    SqlString = SqlString & " OFFSET " & CType(AllDataCount - CType(ConfigurationSettings.AppSettings("bbs_page_count"), Double), String)
+                    If AllDataCount - CType(ConfigurationSettings.AppSettings("bbs_page_count"), Double) >= 0 Then
+                        SqlString = SqlString & " OFFSET " & CType(AllDataCount - CType(ConfigurationSettings.AppSettings("bbs_page_count"), Double), String)
+                    End If
                     db.Command.Parameters.Clear()
                     db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("contents_code")
 
