@@ -1,10 +1,6 @@
 Partial Public Class frmMondaiEditor
     Inherits System.Windows.Forms.Form
 
-#Region " Windows フォーム デザイナで生成されたコード "
-
-#End Region
-
     ''' <summary>
     ''' This also runs after an import. The table is cleared first so that refilling does not add
     ''' the same rows twice.

@@ -1,10 +1,6 @@
 Partial Public Class frmContentsEditorDetail
     Inherits System.Windows.Forms.Form
 
-#Region " Windows フォーム デザイナで生成されたコード "
-
-#End Region
-
     ''' <summary>
     ''' Only normal pages carry a URL. The other page types hide and disable the URL box, its label
     ''' and the preview button, and registration skips URL validation for them.

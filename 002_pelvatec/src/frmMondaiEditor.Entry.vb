@@ -4,10 +4,6 @@ Imports NpgsqlTypes
 Partial Public Class frmMondaiEditor
     Inherits System.Windows.Forms.Form
 
-#Region " Windows フォーム デザイナで生成されたコード "
-
-#End Region
-
     '--------------------------------------------------------------------------------------
     '　機能：登録ボタンクリック時処理
     '　引数：object, System.EventArgs

@@ -1,4 +1,0 @@
-Partial Public Class frmContentsEditorDetail
-    Inherits System.Windows.Forms.Form
-
-End Class
