@@ -41,7 +41,7 @@ Public Class ClassImportFile
                 ofd.Filter = "ＣＳＶファイル(*.csv)|*.csv"
             Case "txt"  'テキストファイルのみ
                 ofd.Filter = "テキストファイル(*.txt)|*.txt"
-            Case "xml"  'テキストファイルのみ
+            Case "xml"  'ＸＭＬファイルのみ
                 ofd.Filter = "ＸＭＬファイル(*.xml)|*.xml"
             Case Else   '全てのインポート対象ファイルを対象とする
                 ofd.Filter = "ＣＳＶファイル(*.csv)|*.csv|テキストファイル(*.txt)|*.txt|ＸＭＬファイル(*.xml)|*.xml"
@@ -100,7 +100,7 @@ Public Class ClassImportFile
         Dim objE As Object          ' エクセルオブジェクト
         Dim objB As Object          ' エクセルワークブックオブジェクト
         Dim objW As Object          ' エクセルワークシートオブジェクト
-        Dim Semicolon As Integer      'ImportFile文字列検索位置
+        Dim intPos As Integer      'ImportFile文字列検索位置
         Dim i As Integer
         Dim str As String           'フォルダ
         Dim strFile As String       '入力ファイル名
@@ -109,19 +109,19 @@ Public Class ClassImportFile
         sb.Panels(0).Text = "インポート処理中です。しばらくお待ち下さい..."
 
         ' ファイルパスからファイル名を抽出
-        Semicolon = Len(FullPathFileName)
-        ' Scans back from the end to the last backslash. Semicolon ends at that position, or 0
+        intPos = Len(FullPathFileName)
+        ' Scans back from the end to the last backslash. intPos ends at that position, or 0
         ' when there is none. For "C:\data\a.xls" (13 characters) the backslash is at 8, giving
         ' folder "C:\data\" and file "a.xls".
-        Do While Semicolon > 0
-            If (Mid(FullPathFileName, Semicolon, 1) = "\") Then
+        Do While intPos > 0
+            If (Mid(FullPathFileName, intPos, 1) = "\") Then
                 Exit Do
             Else
-                Semicolon = Semicolon - 1
+                intPos = intPos - 1
             End If
         Loop
-        str = Left(FullPathFileName, Semicolon)             'フォルダ
-        strFile = Right(FullPathFileName, Len(FullPathFileName) - Semicolon)    '入力ファイル名
+        str = Left(FullPathFileName, intPos)             'フォルダ
+        strFile = Right(FullPathFileName, Len(FullPathFileName) - intPos)    '入力ファイル名
 
         ' エクセル準備
         Dim ImportFileTable As String : ImportFileTable = ""
@@ -143,7 +143,7 @@ Public Class ClassImportFile
             objW = objB.worksheets(1)
             ImportFileTable = objW.name
         Catch ex As Exception
-            MsgBox("エクセルファイルを開けませんでした。インポート処理を中止します。" & vbCrLf & Err.Description, 48, "エクセルオープンエラー")
+            MsgBox("エクセルファイルを開けませんでした。インポート処理を中止します。" & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エクセルオープンエラー")
             Exit Sub
         Finally
             objW = Nothing
@@ -168,17 +168,17 @@ Public Class ClassImportFile
             ' every row inserted so far.
             DBAccess.Command.Transaction = DBAccess.Connection.BeginTransaction   'トランザクション開始
 
-            ' Semicolon is reused here as a zero-based row counter. Messages show Semicolon + 1 as
+            ' intPos is reused here as a zero-based row counter. Messages show intPos + 1 as
             ' the one-based row number.
-            Semicolon = 0 : Do While ExcelAccess.DataReader.Read()
-                sb.Panels(0).Text = FormatNumber(Semicolon, 0) & " 件目をインポート中です。しばらくお待ち下さい..."
+            intPos = 0 : Do While ExcelAccess.DataReader.Read()
+                sb.Panels(0).Text = FormatNumber(intPos, 0) & " 件目をインポート中です。しばらくお待ち下さい..."
 
                 ' ファイル読込カラムのチェック
                 For i = 0 To DataSet_Table.Columns.Count - 1
                     ' Every column of DataSet_Table is looked up by name in the file, so the
                     ' file's header row must carry the same column names.
                     If ExcelAccess.DataReader.Item(DataSet_Table.Columns.Item(i).ColumnName) Is Nothing Then
-                        MsgBox("項目 " & DataSet_Table.Columns.Item(i).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", 16, "ファイル読み込みエラー")
+                        MsgBox("項目 " & DataSet_Table.Columns.Item(i).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", MsgBoxStyle.Critical, "ファイル読み込みエラー")
                         sb.Panels(0).Text = ""
                         frm.Cursor = System.Windows.Forms.Cursors.Default
                         Exit Sub
@@ -214,9 +214,9 @@ Public Class ClassImportFile
                 DBAccess.Command.CommandText = Sql
                 DBAccess.DataReader = DBAccess.Command.ExecuteReader
                 If DBAccess.DataReader.Read() Then
-                    MsgBox(CStr(Semicolon + 1) & "番目のデータは、すでに登録されています。" & vbCrLf & _
+                    MsgBox(CStr(intPos + 1) & "番目のデータは、すでに登録されています。" & vbCrLf & _
                                 vbCrLf & _
-                                "インポート処理を中止します。", 48, "ＤＢ登録済")
+                                "インポート処理を中止します。", MsgBoxStyle.Exclamation, "ＤＢ登録済")
                     DBAccess.Close()
                     sb.Panels(0).Text = ""
                     frm.Cursor = System.Windows.Forms.Cursors.Default
@@ -250,7 +250,7 @@ Public Class ClassImportFile
                 DBAccess.Command.CommandText = Sql
                 DBAccess.Command.ExecuteNonQuery()
 
-                Semicolon = Semicolon + 1
+                intPos = intPos + 1
             Loop
 
             DBAccess.Command.Transaction.Commit()    'コミット
@@ -271,7 +271,7 @@ Public Class ClassImportFile
         Catch ex As Exception
             MsgBox("エラーが発生し、ＤＢ登録出来ませんでした。" & vbCrLf & _
                             vbCrLf & _
-                            ex.Message, 48, "ＤＢ登録エラー")
+                            ex.Message, MsgBoxStyle.Exclamation, "ＤＢ登録エラー")
             If Not DBAccess.Command.Transaction Is Nothing Then DBAccess.Command.Transaction.Rollback()
             Exit Sub
         Finally
@@ -285,7 +285,7 @@ Public Class ClassImportFile
 
         sb.Panels(0).Text = ""
         frm.Cursor = System.Windows.Forms.Cursors.Default
-        MsgBox("ＤＢにインポートしました。", 64, "インポート完了")
+        MsgBox("ＤＢにインポートしました。", MsgBoxStyle.Information, "インポート完了")
 
     End Sub
 
@@ -303,7 +303,7 @@ Public Class ClassImportFile
                                             Optional ByVal Key3 As String = "", _
                                             Optional ByVal Key4 As String = "", _
                                             Optional ByVal Key5 As String = "")
-        Dim Semicolon As Integer      'ImportFile文字列検索位置
+        Dim intPos As Integer      'ImportFile文字列検索位置
         Dim i As Integer
         Dim str As String           'フォルダ
         Dim strFile As String       '入力ファイル名
@@ -312,16 +312,16 @@ Public Class ClassImportFile
         sb.Panels(0).Text = "インポート処理中です。しばらくお待ち下さい..."
 
         ' ファイルパスからファイル名を抽出
-        Semicolon = Len(FullPathFileName)
-        Do While Semicolon > 0
-            If Mid(FullPathFileName, Semicolon, 1) = "\" Then
+        intPos = Len(FullPathFileName)
+        Do While intPos > 0
+            If Mid(FullPathFileName, intPos, 1) = "\" Then
                 Exit Do
             Else
-                Semicolon = Semicolon - 1
+                intPos = intPos - 1
             End If
         Loop
-        str = Left(FullPathFileName, Semicolon)             'フォルダ
-        strFile = Right(FullPathFileName, Len(FullPathFileName) - Semicolon)    '入力ファイル名
+        str = Left(FullPathFileName, intPos)             'フォルダ
+        strFile = Right(FullPathFileName, Len(FullPathFileName) - intPos)    '入力ファイル名
 
         ' ファイル準備
         Dim Sql As String : Sql = ""
@@ -347,14 +347,14 @@ Public Class ClassImportFile
             DBAccess.Connection.Open()
             DBAccess.Command.Transaction = DBAccess.Connection.BeginTransaction   'トランザクション開始
 
-            ' Semicolon counts rows from zero, the same as in ImportXLS.
-            Semicolon = 0 : Do While CsvAccess.DataReader.Read()
-                sb.Panels(0).Text = FormatNumber(Semicolon, 0) & " 件目をインポート中です。しばらくお待ち下さい..."
+            ' intPos counts rows from zero, the same as in ImportXLS.
+            intPos = 0 : Do While CsvAccess.DataReader.Read()
+                sb.Panels(0).Text = FormatNumber(intPos, 0) & " 件目をインポート中です。しばらくお待ち下さい..."
 
                 ' ファイル読込カラムのチェック
                 For i = 0 To DataSet_Table.Columns.Count - 1
                     If CsvAccess.DataReader.Item(DataSet_Table.Columns.Item(i).ColumnName) Is Nothing Then
-                        MsgBox("項目 " & DataSet_Table.Columns.Item(i).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", 16, "ファイル読み込みエラー")
+                        MsgBox("項目 " & DataSet_Table.Columns.Item(i).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", MsgBoxStyle.Critical, "ファイル読み込みエラー")
                         sb.Panels(0).Text = ""
                         frm.Cursor = System.Windows.Forms.Cursors.Default
                         Exit Sub
@@ -386,9 +386,9 @@ Public Class ClassImportFile
                 DBAccess.Command.CommandText = Sql
                 DBAccess.DataReader = DBAccess.Command.ExecuteReader
                 If DBAccess.DataReader.Read() Then
-                    MsgBox(CStr(Semicolon + 1) & "番目のデータは、すでに登録されています。" & vbCrLf & _
+                    MsgBox(CStr(intPos + 1) & "番目のデータは、すでに登録されています。" & vbCrLf & _
                                 vbCrLf & _
-                                "インポート処理を中止します。", 48, "ＤＢ登録済")
+                                "インポート処理を中止します。", MsgBoxStyle.Exclamation, "ＤＢ登録済")
                     DBAccess.Close()
                     sb.Panels(0).Text = ""
                     frm.Cursor = System.Windows.Forms.Cursors.Default
@@ -415,7 +415,7 @@ Public Class ClassImportFile
                 DBAccess.Command.CommandText = Sql
                 DBAccess.Command.ExecuteNonQuery()
 
-                Semicolon = Semicolon + 1
+                intPos = intPos + 1
             Loop
 
             DBAccess.Command.Transaction.Commit()    'コミット
@@ -431,7 +431,7 @@ Public Class ClassImportFile
         Catch ex As Exception
             MsgBox("エラーが発生し、ＤＢ登録出来ませんでした。" & vbCrLf & _
                             vbCrLf & _
-                            ex.Message, 48, "ＤＢ登録エラー")
+                            ex.Message, MsgBoxStyle.Exclamation, "ＤＢ登録エラー")
             If Not DBAccess.Command.Transaction Is Nothing Then DBAccess.Command.Transaction.Rollback()
             Exit Sub
         Finally
@@ -443,7 +443,7 @@ Public Class ClassImportFile
 
         sb.Panels(0).Text = ""
         frm.Cursor = System.Windows.Forms.Cursors.Default
-        MsgBox("ＤＢにインポートしました。", 64, "インポート完了")
+        MsgBox("ＤＢにインポートしました。", MsgBoxStyle.Information, "インポート完了")
 
     End Sub
 
@@ -478,7 +478,7 @@ Public Class ClassImportFile
             xdm.Load(FullPathFileName)
         Catch ex As Exception
             MsgBox("ファイルを読み込めません。" & vbCrLf & _
-                            "ファイル形式に不備がある可能性があります。", 16, "ファイル読み込みエラー")
+                            "ファイル形式に不備がある可能性があります。", MsgBoxStyle.Critical, "ファイル読み込みエラー")
             Exit Sub
         End Try
         ' Every element named TableName anywhere in the document counts as one row. Its child
@@ -489,7 +489,7 @@ Public Class ClassImportFile
         '項目数検索
         If (xln Is Nothing Or xln.Count <= 0) Then
             MsgBox("ファイルを読み込めません。" & vbCrLf & _
-                            "ファイル形式に不備がある可能性があります。", 16, "ファイル読み込みエラー")
+                            "ファイル形式に不備がある可能性があります。", MsgBoxStyle.Critical, "ファイル読み込みエラー")
             Exit Sub
         End If
 
@@ -510,7 +510,7 @@ Public Class ClassImportFile
                     ' A row element lacking a child for any column stops the import here, before
                     ' that row's duplicate check or insert.
                     If xel.Item(DataSet_Table.Columns.Item(j).ColumnName) Is Nothing Then
-                        MsgBox("項目 " & DataSet_Table.Columns.Item(j).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", 16, "ファイル読み込みエラー")
+                        MsgBox("項目 " & DataSet_Table.Columns.Item(j).ColumnName & " がありません。" & vbCrLf & "ファイル形式に不備があります。", MsgBoxStyle.Critical, "ファイル読み込みエラー")
                         sb.Panels(0).Text = ""
                         frm.Cursor = System.Windows.Forms.Cursors.Default
                         Exit Sub
@@ -545,7 +545,7 @@ Public Class ClassImportFile
                 If DBAccess.DataReader.Read() Then
                     MsgBox(CStr(i + 1) & "番目のデータは、すでに登録されています。" & vbCrLf & _
                                 vbCrLf & _
-                                "インポート処理を中止します。", 48, "ＤＢ登録済")
+                                "インポート処理を中止します。", MsgBoxStyle.Exclamation, "ＤＢ登録済")
                     DBAccess.Close()
                     sb.Panels(0).Text = ""
                     frm.Cursor = System.Windows.Forms.Cursors.Default
@@ -593,7 +593,7 @@ Public Class ClassImportFile
         Catch ex As Exception
             MsgBox("エラーが発生し、ＤＢ登録出来ませんでした。" & vbCrLf & _
                             vbCrLf & _
-                            ex.Message, 48, "ＤＢ登録エラー")
+                            ex.Message, MsgBoxStyle.Exclamation, "ＤＢ登録エラー")
             If Not DBAccess.Command.Transaction Is Nothing Then DBAccess.Command.Transaction.Rollback()
             Exit Sub
         Finally
@@ -604,7 +604,7 @@ Public Class ClassImportFile
 
         sb.Panels(0).Text = ""
         frm.Cursor = System.Windows.Forms.Cursors.Default
-        MsgBox("ＤＢにインポートしました。", 64, "インポート完了")
+        MsgBox("ＤＢにインポートしました。", MsgBoxStyle.Information, "インポート完了")
 
     End Sub
 End Class

@@ -39,7 +39,7 @@ Partial Public Class frmContentsEditorDetail
     Private Sub btn登録_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn登録.Click
         Dim strSql As String
         Dim strSyurui As String
-        Dim lngSeqno As Integer
+        Dim intSeqno As Integer
 
         ' Marks from the previous attempt are cleared first, so only errors from this attempt
         ' remain.
@@ -85,7 +85,7 @@ Partial Public Class frmContentsEditorDetail
             strNow = Format(Now(), "yyyy/MM/dd HH:mm:ss.fff")
 
             strSyurui = ""
-            lngSeqno = 1
+            intSeqno = 1
             If rdoNormal.Checked Then
                 strSyurui = "normal"
             ElseIf rdoTest.Checked Then
@@ -123,9 +123,9 @@ Partial Public Class frmContentsEditorDetail
                     ' The new page takes the highest number plus one. For example, with existing
                     ' 1, 2 and 5 the new page gets 6, and gaps are never reused. A content code
                     ' with no pages starts at 1.
-                    lngSeqno = CLng(db.DataReader("seqno")) + 1
+                    intSeqno = CLng(db.DataReader("seqno")) + 1
                 Else
-                    lngSeqno = 1
+                    intSeqno = 1
                 End If
                 db.DataReader.Close()
 
@@ -167,7 +167,7 @@ Partial Public Class frmContentsEditorDetail
                 db.Command.Parameters.Clear()
 
                 db.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                db.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = lngSeqno
+                db.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = intSeqno
                 db.Command.Parameters.Add("@contents_name", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Me.txtDContents_name.Text
                 db.Command.Parameters.Add("@url", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Me.txtDUrl.Text
                 db.Command.Parameters.Add("@syurui", NpgsqlTypes.NpgsqlDbType.Varchar).Value = strSyurui
@@ -189,7 +189,7 @@ Partial Public Class frmContentsEditorDetail
                 Row = CType(Me.dsnayutadb1.tbl_contents_detail.NewRow(), dsNayutadb.tbl_contents_detailRow)
 
                 Row.contents_code = txtContents_code.Text
-                Row.seqno = lngSeqno
+                Row.seqno = intSeqno
                 Row.contents_name = Me.txtDContents_name.Text
                 Row.url = Me.txtDUrl.Text
                 Row.syurui = strSyurui
@@ -205,7 +205,7 @@ Partial Public Class frmContentsEditorDetail
 
                 ' Filling the sequence number makes the next press of the register button take the
                 ' update branch instead of inserting a second page.
-                Me.txtSeqno.Text = lngSeqno
+                Me.txtSeqno.Text = intSeqno
                 Me.txtTouroku_Nichiji.Text = strNow
                 Me.txtTourokusya_code.Text = ""
                 Me.txtTourokusya_name.Text = ""

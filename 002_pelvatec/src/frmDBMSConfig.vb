@@ -867,7 +867,7 @@ Public Class frmDBMSConfig
         If xElmList Is Nothing Or xElmList.Count <= 0 Then
             StatusBar1.Panels(0).Text = ""
             Me.Cursor = Cursors.Default
-            MsgBox("設定ファイルを読み込めません。" & Chr(13) & Chr(10) & _
+            MsgBox("設定ファイルを読み込めません。" & ControlChars.CrLf & _
                    "ファイル形式に不備がある可能性があります。", MsgBoxStyle.Critical, "設定情報ファイル読み込みエラー")
             Exit Sub
         End If

@@ -43,7 +43,7 @@ Partial Public Class frmSeiseki2
         ClearDetail()
 
         'DB接続を作成する
-        Dim cls As New DataBaseAccess(strConnectionString)
+        Dim objDBAccess As New DataBaseAccess(strConnectionString)
         Dim strSQL As String = ""
 
         '━━━━━━━━━━━━━━━ 既存データの検索 ━━━━━━━━━━━━━━━
@@ -56,15 +56,15 @@ Partial Public Class frmSeiseki2
         ' The query is limited to the contents code and SEQNO already in the header boxes. Nothing
         ' in this form fills them, so they must be set before the form is first shown, when Load
         ' fires.
-        cls.DataAdapter.SelectCommand.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = Trim(txtContents_code.Text)
-        cls.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = Trim(txtSeqno.Text)
+        objDBAccess.DataAdapter.SelectCommand.Parameters.Add("@contents_code", NpgsqlDbType.Varchar).Value = Trim(txtContents_code.Text)
+        objDBAccess.DataAdapter.SelectCommand.Parameters.Add("@seqno", NpgsqlDbType.Unknown).Value = Trim(txtSeqno.Text)
 
         strSQL += " ORDER BY contents_code ASC, seqno ASC, mondai_bangou ASC, user_code ASC"
 
         Try
 
-            cls.DataAdapter.SelectCommand.CommandText = strSQL
-            GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() cls.DataAdapter.Fill(dsnayutadb1, "tbl_seiseki"))
+            objDBAccess.DataAdapter.SelectCommand.CommandText = strSQL
+            GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() objDBAccess.DataAdapter.Fill(dsnayutadb1, "tbl_seiseki"))
 
         Catch ex As Exception
             MsgBox("エラーが発生しました。エラーの内容は以下の通りです。" & vbCrLf & vbCrLf & Err.Number & ":" & Err.Description, _
@@ -243,12 +243,10 @@ Partial Public Class frmSeiseki2
         If grdResult.CurrentRowIndex < 0 Then Exit Sub
 
         Dim dvRow As DataRowView = BindingContext(dsnayutadb1, "tbl_seiseki").Current
-        ' 292 is 4 (Yes/No) + 32 (question icon) + 256 (second button default), so pressing Enter
-        ' answers No.
         Dim objDBAccess As DataBaseAccess
 
         '「いいえ」をクリックされた場合は中止
-        If MsgBox("このデータをデータベースから削除してもよろしいですか？", 292, "データの削除") = vbNo Then Exit Sub
+        If MsgBox("このデータをデータベースから削除してもよろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "データの削除") = vbNo Then Exit Sub
 
         Cursor = Cursors.WaitCursor
         StatusBar1.Panels(0).Text = "削除中です。しばらくお待ち下さい..."
@@ -327,20 +325,20 @@ Partial Public Class frmSeiseki2
     Private Sub btnOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutput.Click
 
         '出力クラスのインスタンス生成
-        Dim CscFile As New ClassOutputFile()
+        Dim ocf As New ClassOutputFile()
 
         ' Exports only the rows held in the local table, that is this content page's results as
         ' last loaded.
-        Call CscFile.OutputFile(Me, dsnayutadb1.tbl_seiseki, "tbl_seiseki", StatusBar1, "all")
+        Call ocf.OutputFile(Me, dsnayutadb1.tbl_seiseki, "tbl_seiseki", StatusBar1, "all")
 
     End Sub
 
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
 
         'インポートクラスのインスタンス生成
-        Dim CscFile As New ClassImportFile()
+        Dim imf As New ClassImportFile()
 
-        GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() CscFile.ImportFile( _
+        GridUpdate(grdResult, dsnayutadb1, "tbl_seiseki", Sub() imf.ImportFile( _
                 Me, _
                 dsnayutadb1.tbl_seiseki, _
                 "tbl_seiseki", _

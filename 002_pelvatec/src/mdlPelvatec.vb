@@ -64,7 +64,6 @@ Module mdlPelvatec
         Dim XmlDoc As New XmlDocument
         Dim ConfigNodeList As XmlNodeList
         Dim ConfigElement As XmlElement
-        Dim isOk As Boolean = False
 
         If File.Exists("config.xml") = False Then
             MsgBox("設定ファイルが見つかりません。", MsgBoxStyle.Critical, "設定情報ファイル読み込みエラー")
@@ -128,9 +127,7 @@ Module mdlPelvatec
 
         Encoding = ConfigElement("Encoding").InnerText
 
-        isOk = True
-
-        Return isOk
+        Return True
 
     End Function
 
@@ -163,7 +160,7 @@ Module mdlPelvatec
             '　取得件数確認（Read）
             If DBAccess.DataReader.Read() = True Then
 
-                strOut = Trim(CType(DBAccess.DataReader("kanrisya_name") & "", String))
+                strOut = Trim(DBAccess.DataReader("kanrisya_name") & "")
 
             Else
                 strOut = ""
@@ -208,7 +205,7 @@ Module mdlPelvatec
             '　取得件数確認（Read）
             If DBAccess.DataReader.Read() = True Then
 
-                strOut = Trim(CType(DBAccess.DataReader("tantousya_name") & "", String))
+                strOut = Trim(DBAccess.DataReader("tantousya_name") & "")
 
             Else
                 strOut = ""
@@ -253,7 +250,7 @@ Module mdlPelvatec
             '　取得件数確認（Read）
             If DBAccess.DataReader.Read() = True Then
 
-                strOut = Trim(CType(DBAccess.DataReader("user_name") & "", String))
+                strOut = Trim(DBAccess.DataReader("user_name") & "")
 
             Else
                 strOut = ""
@@ -345,7 +342,7 @@ Module mdlPelvatec
             '　取得件数確認（Read）
             If DBAccess.DataReader.Read() = True Then
 
-                strOut = Trim(CType(DBAccess.DataReader("contents_name") & "", String))
+                strOut = Trim(DBAccess.DataReader("contents_name") & "")
 
             Else
                 strOut = ""
@@ -396,7 +393,7 @@ Module mdlPelvatec
             '　取得件数確認（Read）
             If DBAccess.DataReader.Read() = True Then
 
-                strOut = Trim(CType(DBAccess.DataReader("contents_name") & "", String))
+                strOut = Trim(DBAccess.DataReader("contents_name") & "")
 
             Else
                 strOut = ""
