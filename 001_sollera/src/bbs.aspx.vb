@@ -63,8 +63,8 @@ Public Class bbs
 
         Dim SqlString As String = ""
 
-        Dim HatsugenNoSaiShoki As Long = 9999999999
-        Dim HatsugenNoSaiKoukyuu As Long = 0
+        Dim HatsugenNoSaishin As Long = 9999999999
+        Dim HatsugenNoSaiko As Long = 0
 
         If Request.QueryString("move") Is Nothing Then
             'クエリーストリングが無い場合はソート順 号数の降順の最新データ
@@ -90,9 +90,9 @@ Public Class bbs
             Do Until db.DataReader.Read = False
 
                 If lngCount = 1 Then
-                    HatsugenNoSaiShoki = CType(db.DataReader("hatsugen_no"), Long)
+                    HatsugenNoSaishin = CType(db.DataReader("hatsugen_no"), Long)
                 End If
-                HatsugenNoSaiKoukyuu = CType(db.DataReader("hatsugen_no"), Long)
+                HatsugenNoSaiko = CType(db.DataReader("hatsugen_no"), Long)
 
                 Response.Write("<hr>")
                 Response.Write("<font size='+1' color='blue'><b>" & db.DataReader("title") & "</b></font><br>")
@@ -127,12 +127,12 @@ Public Class bbs
 
             Loop
 
-            If IsExistTable("tbl_bbs", "hatsugen_no", "contents_code", Request.QueryString("contents_code"), "", "", "", "", "", "", "", "", "hatsugen_no > " & HatsugenNoSaiShoki & SqlKensakuMojiretsu) = True Then
-                hlinkPrev.NavigateUrl = "bbs.aspx?contents_code=" & Request.QueryString("contents_code") & "&hatsugen_no=" & HatsugenNoSaiShoki & "&move=prev&KensakuJouken=" & KensakuJouken
+            If IsExistTable("tbl_bbs", "hatsugen_no", "contents_code", Request.QueryString("contents_code"), "", "", "", "", "", "", "", "", "hatsugen_no > " & HatsugenNoSaishin & SqlKensakuMojiretsu) = True Then
+                hlinkPrev.NavigateUrl = "bbs.aspx?contents_code=" & Request.QueryString("contents_code") & "&hatsugen_no=" & HatsugenNoSaishin & "&move=prev&KensakuJouken=" & KensakuJouken
             End If
 
-            If IsExistTable("tbl_bbs", "hatsugen_no", "contents_code", Request.QueryString("contents_code"), "", "", "", "", "", "", "", "", "hatsugen_no < " & HatsugenNoSaiKoukyuu & SqlKensakuMojiretsu) = True Then
-                hlinkNext.NavigateUrl = "bbs.aspx?contents_code=" & Request.QueryString("contents_code") & "&hatsugen_no=" & HatsugenNoSaiKoukyuu & "&move=next&KensakuJouken=" & KensakuJouken
+            If IsExistTable("tbl_bbs", "hatsugen_no", "contents_code", Request.QueryString("contents_code"), "", "", "", "", "", "", "", "", "hatsugen_no < " & HatsugenNoSaiko & SqlKensakuMojiretsu) = True Then
+                hlinkNext.NavigateUrl = "bbs.aspx?contents_code=" & Request.QueryString("contents_code") & "&hatsugen_no=" & HatsugenNoSaiko & "&move=next&KensakuJouken=" & KensakuJouken
             End If
 
         Catch ex As Exception

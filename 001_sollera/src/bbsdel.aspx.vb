@@ -102,7 +102,7 @@ Public Class bbsdel
             txtHenshin_no.Text = Server.HtmlEncode(Trim(Request.QueryString("henshin_no")))
 
             'データベースアクセスに必要なオブジェクトをインスタンス化する
-            Dim [MyClass] As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
+            Dim objDB As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
 
             'SQL文を作成する
             Dim strsql As String
@@ -113,24 +113,24 @@ Public Class bbsdel
             strsql = strsql & " WHERE tbl_bbs.contents_code = @contents_code"
             strsql = strsql & "   AND tbl_bbs.hatsugen_no   = @hatsugen_no"
             strsql = strsql & "   AND tbl_bbs.henshin_no    = @henshin_no"
-            [MyClass].Command.CommandText = strsql
+            objDB.Command.CommandText = strsql
 
             'パラメータを設定してやる
-            [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Request.QueryString("contents_code")
-            [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("hatsugen_no")
-            [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("henshin_no")
+            objDB.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = Request.QueryString("contents_code")
+            objDB.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("hatsugen_no")
+            objDB.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = Request.QueryString("henshin_no")
 
             'SQLを実行してデータを取得する
             Try
-                [MyClass].Connection.Open()
+                objDB.Connection.Open()
 
-                [MyClass].DataReader = [MyClass].Command.ExecuteReader()
-                If [MyClass].DataReader.Read = True Then
-                    txtContents_name.Text = [MyClass].DataReader("contents_name")
-                    txtUser_code.Text = [MyClass].DataReader("user_code")
-                    txtUser_name.Text = [MyClass].DataReader("user_name")
-                    txtTitle.Text = [MyClass].DataReader("title")
-                    txtNaiyou.Text = [MyClass].DataReader("naiyou")
+                objDB.DataReader = objDB.Command.ExecuteReader()
+                If objDB.DataReader.Read = True Then
+                    txtContents_name.Text = objDB.DataReader("contents_name")
+                    txtUser_code.Text = objDB.DataReader("user_code")
+                    txtUser_name.Text = objDB.DataReader("user_name")
+                    txtTitle.Text = objDB.DataReader("title")
+                    txtNaiyou.Text = objDB.DataReader("naiyou")
                 Else
                     lblMessage.Text = "エラー：ＤＢに存在しません。"
                 End If
@@ -138,10 +138,10 @@ Public Class bbsdel
             Catch ex As Exception
                 lblMessage.Text = Err.Number & ":" & Err.Description
             Finally
-                [MyClass].Close()
+                objDB.Close()
             End Try
 
-            '**PARAM1**btnSakujoに、javascriptを埋め込み
+            'btnSakujoに、javascriptを埋め込み
             btnSakujo.Attributes.Add("onclick", "return confirm('この内容を削除して宜しいですか？');")
         End If
 
@@ -165,7 +165,7 @@ Public Class bbsdel
         End If
 
         'データベースアクセスに必要なオブジェクトをインスタンス化する
-        Dim [MyClass] As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
+        Dim objDB As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
 
         'SQL文を作成する
         Dim strsql As String
@@ -175,23 +175,23 @@ Public Class bbsdel
         strsql = strsql & " WHERE tbl_bbs.contents_code = @contents_code"
         strsql = strsql & "   AND tbl_bbs.hatsugen_no   = @hatsugen_no"
         strsql = strsql & "   AND tbl_bbs.henshin_no    = @henshin_no"
-        [MyClass].Command.CommandText = strsql
+        objDB.Command.CommandText = strsql
 
         'パラメータを設定してやる
-        [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
-        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
+        objDB.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
+        objDB.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
+        objDB.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
 
         'SQLを実行してデータを取得する
         Try
-            [MyClass].Connection.Open()
+            objDB.Connection.Open()
 
             '該当するKeyが存在するかを確認する
-            [MyClass].DataReader = [MyClass].Command.ExecuteReader()
-            If [MyClass].DataReader.Read = True Then
+            objDB.DataReader = objDB.Command.ExecuteReader()
+            If objDB.DataReader.Read = True Then
 
                 '該当するKeyが存在する場合
-                If txtPassword.Text = [MyClass].DataReader("password") Then
+                If txtPassword.Text = objDB.DataReader("password") Then
                     args.IsValid = True
                 Else
                     args.IsValid = False
@@ -207,7 +207,7 @@ Public Class bbsdel
             lblMessage.Text = Err.Number & ":" & Err.Description
             args.IsValid = False
         Finally
-            [MyClass].Close()
+            objDB.Close()
         End Try
 
     End Sub
@@ -228,7 +228,7 @@ Public Class bbsdel
         End If
 
         'データベースアクセスに必要なオブジェクトをインスタンス化する
-        Dim [MyClass] As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
+        Dim objDB As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
 
         'SQL文を作成する
         Dim strsql As String
@@ -237,50 +237,50 @@ Public Class bbsdel
         strsql = strsql & " WHERE tbl_bbs.contents_code = @contents_code"
         strsql = strsql & "   AND tbl_bbs.hatsugen_no   = @hatsugen_no"
         strsql = strsql & "   AND tbl_bbs.henshin_no    = @henshin_no"
-        [MyClass].Command.CommandText = strsql
+        objDB.Command.CommandText = strsql
 
         'パラメータを設定してやる
-        [MyClass].Command.Parameters.Clear()
-        [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-        [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
-        [MyClass].Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
+        objDB.Command.Parameters.Clear()
+        objDB.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
+        objDB.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
+        objDB.Command.Parameters.Add("@henshin_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHenshin_no.Text
 
         'SQLを実行する
         Try
-            [MyClass].Connection.Open()
+            objDB.Connection.Open()
 
             'トランザクション開始
-            [MyClass].Command.Transaction = [MyClass].Connection.BeginTransaction()
+            objDB.Command.Transaction = objDB.Connection.BeginTransaction()
 
-            [MyClass].Command.ExecuteNonQuery()
+            objDB.Command.ExecuteNonQuery()
 
-            '**muryou**返信Ｎｏが０の時はメール送信レコードも消す
+            '返信Ｎｏが０の時はメール送信レコードも消す
             If txtHenshin_no.Text = "0" Then
                 'SQL文を作成する
                 strsql = ""
                 strsql = strsql & "DELETE FROM tbl_bbsmail"
                 strsql = strsql & " WHERE tbl_bbsmail.contents_code = @contents_code"
                 strsql = strsql & "   AND tbl_bbsmail.hatsugen_no   = @hatsugen_no"
-                [MyClass].Command.CommandText = strsql
+                objDB.Command.CommandText = strsql
 
                 'パラメータを設定してやる
-                [MyClass].Command.Parameters.Clear()
-                [MyClass].Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
-                [MyClass].Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
+                objDB.Command.Parameters.Clear()
+                objDB.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = txtContents_code.Text
+                objDB.Command.Parameters.Add("@hatsugen_no", NpgsqlTypes.NpgsqlDbType.Unknown).Value = txtHatsugen_no.Text
             End If
 
-            [MyClass].Command.ExecuteNonQuery()
+            objDB.Command.ExecuteNonQuery()
 
             'コミット
-            [MyClass].Command.Transaction.Commit()
+            objDB.Command.Transaction.Commit()
 
         Catch ex As Exception
             'エラーの時はロールバック
-            If Not [MyClass].Command.Transaction Is Nothing Then [MyClass].Command.Transaction.Rollback()
+            If Not objDB.Command.Transaction Is Nothing Then objDB.Command.Transaction.Rollback()
             lblMessage.Text = "データベース削除中にエラーが発生しました。<br>" & Err.Number & ":" & Err.Description
             Exit Sub
         Finally
-            [MyClass].Close()
+            objDB.Close()
         End Try
 
         ''データ操作部を制御不能にする

@@ -142,10 +142,10 @@ Public Class bbshenshin
             If dba.DataReader.Read Then
                 lngMaxHenshin_no = CLng(dba.DataReader("henshin_no") + 1)
             Else
-                lngMaxHenshin_no = CLng(1)
+                lngMaxHenshin_no = 1
             End If
 
-        Catch ex2 As Exception
+        Catch ex As Exception
             'メッセージ
             Me.lblMessage.Text = CStr(Err.Number) & ":" & Err.Description
             Exit Sub
@@ -270,7 +270,7 @@ Public Class bbshenshin
             thrd = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf Me.MailSoushin))
             thrd.Start()
 
-        Catch ex3 As Exception
+        Catch ex As Exception
             'エラー(ロールバック)
             If Not dba.Command.Transaction Is Nothing Then dba.Command.Transaction.Rollback()
 
@@ -374,7 +374,7 @@ Public Class bbshenshin
 
             Loop
 
-        Catch ex4 As Exception
+        Catch ex As Exception
             'メッセージ
             Me.lblMessage.Text = CStr(Err.Number) & ":" & Err.Description
             Exit Sub

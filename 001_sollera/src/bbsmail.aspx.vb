@@ -159,7 +159,7 @@ Public Class bbsmail
         '-----------------------------------------------------------------
         strSQL = ""
         strSQL &= "INSERT INTO tbl_bbsmail "
-        strSQL &= "(" '1
+        strSQL &= "("
         strSQL &= " contents_code,"
         strSQL &= " hatsugen_no,"
         strSQL &= " mail,"
@@ -173,7 +173,7 @@ Public Class bbsmail
         strSQL &= " koushinsya_code,"
         strSQL &= " koushinsya_name"
         strSQL &= ") "
-        strSQL &= "VALUES(" '2
+        strSQL &= "VALUES("
         strSQL &= " @contents_code,"
         strSQL &= " @hatsugen_no,"
         strSQL &= " @mail,"
@@ -186,7 +186,7 @@ Public Class bbsmail
         strSQL &= " @WriteDateTime,"
         strSQL &= " '',"
         strSQL &= " ''"
-        strSQL &= ")" '2
+        strSQL &= ")"
         '-----------------------------------------------------------------
 
         oDataBaseAccess.Command.CommandText = strSQL

@@ -41,7 +41,6 @@ Public Class contentsichiran
         sSQL += "  LEFT OUTER JOIN tbl_tantousya ON tbl_tantousya.tantousya_code = tbl_contents_header.tantousya_code"
         sSQL += "  LEFT OUTER JOIN tbl_contents_detail ON tbl_contents_detail.contents_code = tbl_contents_header.contents_code and tbl_contents_detail.seqno = '1'"
         sSQL += " ORDER BY tbl_contents_header.contents_code ASC"
-        dba.Command.CommandText = ""
         dba.Command.CommandText = sSQL
 
         Try

@@ -33,7 +33,7 @@ Public Class contentsmenu
         'データベース接続文字列を定義する
         Dim dba As New DataBaseAccess(System.Configuration.ConfigurationSettings.AppSettings("ConnectionString"))
 
-        Dim sSQL As String, iCount As Integer, LinkButton As HyperLink
+        Dim sSQL As String, iCount As Integer, hlContents As HyperLink
 
         'SQL作成
         sSQL = ""
@@ -52,20 +52,20 @@ Public Class contentsmenu
 
             'リスト部分の出力
             While dba.DataReader.Read
-                LinkButton = New HyperLink
-                PlaceHolder1.Controls.Add(LinkButton)
-                LinkButton.Text = dba.DataReader.Item("contents_name") & "<br>"
-                LinkButton.ID = "hl" & iCount
-                LinkButton.Target = "main"
+                hlContents = New HyperLink
+                PlaceHolder1.Controls.Add(hlContents)
+                hlContents.Text = dba.DataReader.Item("contents_name") & "<br>"
+                hlContents.ID = "hl" & iCount
+                hlContents.Target = "main"
                 Select Case dba.DataReader.Item("syurui")
                     Case "normal"
-                        LinkButton.NavigateUrl = dba.DataReader.Item("url")
+                        hlContents.NavigateUrl = dba.DataReader.Item("url")
                     Case "test"
-                        LinkButton.NavigateUrl = "test.aspx?contents_code=" & dba.DataReader.Item("contents_code") & "&seqno=" & dba.DataReader.Item("seqno") & "&mondai_bangou=0"
+                        hlContents.NavigateUrl = "test.aspx?contents_code=" & dba.DataReader.Item("contents_code") & "&seqno=" & dba.DataReader.Item("seqno") & "&mondai_bangou=0"
                     Case "shitsumonhyou"
-                        LinkButton.NavigateUrl = "shitsumonhyou.aspx?contents_code=" & dba.DataReader.Item("contents_code") & "&seqno=" & dba.DataReader.Item("seqno") & "&shitsumon_bangou=0"
+                        hlContents.NavigateUrl = "shitsumonhyou.aspx?contents_code=" & dba.DataReader.Item("contents_code") & "&seqno=" & dba.DataReader.Item("seqno") & "&shitsumon_bangou=0"
                     Case Else
-                        LinkButton.NavigateUrl = dba.DataReader.Item("url")
+                        hlContents.NavigateUrl = dba.DataReader.Item("url")
                 End Select
                 iCount = iCount + 1
             End While

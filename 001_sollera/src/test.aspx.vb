@@ -8,7 +8,7 @@ Public Class test
 
 #Region " Web フォーム デザイナが生成するコード "
 
-    '此為與 Web Form 設計程式一起運作的必要呼叫
+    'この呼び出しは Web フォーム デザイナで必要です。
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 
     End Sub
@@ -31,7 +31,7 @@ Public Class test
             'ここにユーザー コードを配置して、ページを初期化します。
             Dim contents_code As String = ""
             Dim mondai_bangou As Long
-            Dim dateCount As Integer
+            Dim dataCount As Integer
             Dim p_seqno As Long = 0
 
             mondai_bangou = 0
@@ -69,11 +69,11 @@ Public Class test
             Else
                 ' The number of rows sharing this question number; OutputNaiyou uses it as the
                 ' range for picking one at random.
-                dateCount = GetExistCount(contents_code, p_seqno, mondai_bangou)
+                dataCount = GetExistCount(contents_code, p_seqno, mondai_bangou)
 
                 ' A count of 0 with a nonzero request means the previous question was the last
                 ' one.
-                If dateCount = 0 Then
+                If dataCount = 0 Then
                     Dim i As Integer
                     For i = 0 To Me.Controls.Count - 1
                         Me.Controls(i).Visible = False
@@ -84,7 +84,7 @@ Public Class test
                         Response.Write("全問終了しました。<br>お疲れ様でした。")
                     End If
                 Else
-                    OutputNaiyou(contents_code, p_seqno, mondai_bangou, dateCount)
+                    OutputNaiyou(contents_code, p_seqno, mondai_bangou, dataCount)
                 End If
 
             End If
@@ -115,9 +115,9 @@ Public Class test
         sql += " LIMIT 1"
 
         dba.Command.CommandText = sql
-        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
-        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = contents_code
+        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = seqno
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = mondai_bangou
 
         Try
             dba.Connection.Open()
@@ -159,9 +159,9 @@ Public Class test
         sql += " LIMIT 1"
 
         dba.Command.CommandText = sql
-        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
-        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = contents_code
+        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = seqno
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = mondai_bangou
 
         Try
             dba.Connection.Open()
@@ -211,9 +211,9 @@ Public Class test
         sql += " OFFSET " & CStr(GetRandomValue(offset) - 1)
 
         dba.Command.CommandText = sql
-        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value() = contents_code
-        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value() = seqno
-        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value() = mondai_bangou
+        dba.Command.Parameters.Add("@contents_code", NpgsqlTypes.NpgsqlDbType.Varchar).Value = contents_code
+        dba.Command.Parameters.Add("@seqno", NpgsqlTypes.NpgsqlDbType.Numeric).Value = seqno
+        dba.Command.Parameters.Add("@mondai_bangou", NpgsqlTypes.NpgsqlDbType.Unknown).Value = mondai_bangou
 
         Try
             dba.Connection.Open()

@@ -76,7 +76,7 @@ Public Class usertouroku
             Return
         End If
 
-        Dim DataBaseAccess As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
+        Dim objDB As New DataBaseAccess(ConfigurationSettings.AppSettings("ConnectionString"))
 
         Dim strSql As String = ""
         strSql += "INSERT into tbl_user "
@@ -100,25 +100,25 @@ Public Class usertouroku
         strSql += " '',"
         strSql += " ''"
         strSql += ")"
-        DataBaseAccess.Command.CommandText = strSql
-        DataBaseAccess.Command.Parameters.Clear()
-        DataBaseAccess.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
-        DataBaseAccess.Command.Parameters.Add("@user_name", NpgsqlDbType.Varchar).Value = txtUser_name.Text
-        DataBaseAccess.Command.Parameters.Add("@yomigana", NpgsqlDbType.Varchar).Value = txtYomigana.Text
-        DataBaseAccess.Command.Parameters.Add("@password", NpgsqlDbType.Varchar).Value = txtPassword.Text
-        DataBaseAccess.Command.Parameters.Add("@mail1", NpgsqlDbType.Varchar).Value = txtMail1.Text
-        DataBaseAccess.Command.Parameters.Add("@WriteDateTime", NpgsqlDbType.Varchar).Value = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
+        objDB.Command.CommandText = strSql
+        objDB.Command.Parameters.Clear()
+        objDB.Command.Parameters.Add("@user_code", NpgsqlDbType.Varchar).Value = txtUser_code.Text
+        objDB.Command.Parameters.Add("@user_name", NpgsqlDbType.Varchar).Value = txtUser_name.Text
+        objDB.Command.Parameters.Add("@yomigana", NpgsqlDbType.Varchar).Value = txtYomigana.Text
+        objDB.Command.Parameters.Add("@password", NpgsqlDbType.Varchar).Value = txtPassword.Text
+        objDB.Command.Parameters.Add("@mail1", NpgsqlDbType.Varchar).Value = txtMail1.Text
+        objDB.Command.Parameters.Add("@WriteDateTime", NpgsqlDbType.Varchar).Value = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
         Try
-            DataBaseAccess.Connection.Open()
-            DataBaseAccess.Command.Transaction = DataBaseAccess.Connection.BeginTransaction()
-            DataBaseAccess.Command.ExecuteNonQuery()
-            DataBaseAccess.Command.Transaction.Commit()
+            objDB.Connection.Open()
+            objDB.Command.Transaction = objDB.Connection.BeginTransaction()
+            objDB.Command.ExecuteNonQuery()
+            objDB.Command.Transaction.Commit()
         Catch ex As Exception
-            If Not DataBaseAccess.Command.Transaction Is Nothing Then DataBaseAccess.Command.Transaction.Rollback()
-            lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" + CStr(Err().Number) + ":" + Err().Description
+            If Not objDB.Command.Transaction Is Nothing Then objDB.Command.Transaction.Rollback()
+            lblMessage.Text = "データベース登録中にエラーが発生しました。<br>" + CStr(Err.Number) + ":" + Err.Description
             Return
         Finally
-            DataBaseAccess.Close()
+            objDB.Close()
         End Try
 
         txtUser_code.Enabled = False
