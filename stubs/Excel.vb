@@ -53,9 +53,9 @@ Public Class ExcelWorkbooks
         Dim sheet = book.Worksheets(1)
         Dim lines = File.ReadAllLines(fileName, System.Text.Encoding.GetEncoding(932))
         For r = 0 To lines.Length - 1
-            Dim fields = lines(r).Trim(""""c).Split(New String() {""","""}, StringSplitOptions.None)
+            Dim fields = Global.System.Data.OleDb.OleDbCommand.SplitRecord(lines(r))
             For c = 0 To fields.Length - 1
-                sheet.Cells(r + 1, c + 1).Value = fields(c).Replace("""""", """")
+                sheet.Cells(r + 1, c + 1).Value = fields(c)
             Next
         Next
         app.ActiveWorkbook = book

@@ -62,7 +62,8 @@ Namespace Global.System.Data.OleDb
             Return records
         End Function
 
-        Private Shared Function SplitRecord(ByVal line As String) As String()
+        ' One record's fields; a doubled quote inside a quoted field stands for one quote.
+        Friend Shared Function SplitRecord(ByVal line As String) As String()
             Dim fields As New List(Of String)
             Dim field As New StringBuilder
             Dim quoted = False
