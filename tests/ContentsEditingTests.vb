@@ -92,6 +92,40 @@ Public Class ContentsEditingTests
         End Using
     End Sub
 
+    ' A click on the row header left of the cell r, as the mouse gives it to the list: focus, then
+    ' the button press.
+    Private Sub ClickRowHeader(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
+        grd.Select()
+        GetType(DataGrid).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New MouseEventArgs(MouseButtons.Left, 1, r.X - 5, r.Y + 2, 0)})
+    End Sub
+
+    ' The last row, picked by its row header, then the first, then the only one; each time < and
+    ' a click on the first row header follow.
+    <Fact>
+    Public Sub DeletingTheLastRowLeavesTheListWorking()
+        Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '1', 'test'), ('K1', 2, '2', 'test'), ('K1', 3, '3', 'test')")
+        Db.Exec("INSERT INTO tbl_question (contents_code, seqno, mondai_bangou, mondai_seqno) VALUES ('K1', 1, 1, 1), ('K1', 1, 2, 1), ('K1', 1, 3, 1)")
+        Db.Exec("INSERT INTO tbl_seiseki (contents_code, seqno, mondai_bangou, user_code) VALUES ('K1', 1, 1, 'U1'), ('K1', 1, 2, 'U1'), ('K1', 1, 3, 'U1')")
+        For Each f As Form In {Page(New frmMondaiEditor, "1"), Page(New frmSeiseki2, "1"), Detail("K1")}
+            Using f
+                Dim box = Dialogs.Member(f, If(TypeOf f Is frmContentsEditorDetail, "txtDContents_name", "txtMondai_bangou"))
+                Dim grd As DataGrid = Dialogs.Member(f, "grdResult")
+                Dim first = grd.GetCellBounds(0, 0)
+                ClickRowHeader(grd, grd.GetCellBounds(2, 0))
+                Dialogs.Member(f, "btn新規追加").PerformClick()
+                Dialogs.Member(f, "TabControl1").SelectedIndex = 0
+                For Each shown In {"1 / 2:1", "1 / 1:2", "0 / 0:"}
+                    Dialogs.Member(f, "btn削除").Select()
+                    Dialogs.Run(Sub() Dialogs.Member(f, "btn削除").PerformClick(), DialogResult.Yes)
+                    Dialogs.Member(f, "btnMovePrev").PerformClick()
+                    Assert.Equal(shown, Dialogs.Member(f, "lblDataCount").Text & ":" & box.Text)
+                    ClickRowHeader(grd, first)
+                    Assert.Equal(shown, Dialogs.Member(f, "lblDataCount").Text & ":" & box.Text)
+                Next
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub PageEditorChecksNameAndUrlAndPreviews()
         Using d = Detail("K1")

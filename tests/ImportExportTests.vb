@@ -65,6 +65,26 @@ Public Class ImportExportTests
         Assert.Equal(before, Rows(table))
     End Sub
 
+    <Theory>
+    <InlineData("tbl_contents_detail")>
+    <InlineData("tbl_question")>
+    <InlineData("tbl_seiseki")>
+    Public Sub ExportRightAfterADeleteHoldsTheRemainingRows(ByVal table As String)
+        Using f = Screen(table)
+            Dim b As Button = Dialogs.Member(f, "btn削除")
+            Dialogs.Run(Sub() b.PerformClick(), DialogResult.Yes)
+            Dim remaining = Rows(table)
+            For Each kind In {"csv", "xls"}
+                Assert.Empty(Click(f, "btnOutput", Path.Combine(Folder, table & "." & kind)))
+            Next
+            For Each kind In {"csv", "xls"}
+                Db.Exec("DELETE FROM " & table)
+                Click(f, "btnImport", Path.Combine(Folder, table & "." & kind))
+                Assert.Equal(remaining, Rows(table))
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ImportRefusesRowsThatExistAndFilesWithoutAColumn()
         Dim file = Path.Combine(Folder, "tbl_question.csv")

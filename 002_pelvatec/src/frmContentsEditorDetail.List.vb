@@ -620,7 +620,7 @@ Partial Public Class frmContentsEditorDetail
             da.Command.Transaction.Commit()
 
             ' コミット後に、画面の行を削除する
-            row_select.Delete()
+            GridRemove(grdResult, dsnayutadb1, "tbl_contents_detail", row_select.Row)
 
         Catch ex As Exception
             If Not da.Command.Transaction Is Nothing Then da.Command.Transaction.Rollback()

@@ -345,7 +345,7 @@ Partial Public Class frmMondaiEditor
             dba.Command.Transaction.Commit()
 
             ' DataSet上の削除
-            rowView.Delete()
+            GridRemove(grdResult, dsnayutadb1, "tbl_question", rowView.Row)
 
         Catch Exp As Exception
 

@@ -282,7 +282,7 @@ Partial Public Class frmSeiseki2
 
             objDBAccess.Command.Transaction.Commit()
             ' Removing the row locally after the commit keeps the grid in step without reloading.
-            dvRow.Delete()
+            GridRemove(grdResult, dsnayutadb1, "tbl_seiseki", dvRow.Row)
 
         Catch ex As Exception
 

@@ -635,6 +635,21 @@ Module mdlPelvatec
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------
+    '　一覧グリッドの表から行を取り除く
+    '　（削除の印だけを付けた行はファイル出力で読めないため、表から除く。Mono の DataGrid は、
+    '　　現在の行が消えても現在行を動かさず、行見出しの選択も残すため、グリッドを結んだまま除き、
+    '　　結び直して現在行を一覧の位置に合わせる。空になった読み取り専用の一覧は、クリックで新しい行を
+    '　　編集させない）
+    '-----------------------------------------------------------------------------------------------------------------
+    Public Sub GridRemove(ByVal grd As DataGrid, ByVal ds As DataSet, ByVal TableName As String, ByVal Row As DataRow)
+        ds.Tables(TableName).Rows.Remove(Row)
+        grd.SetDataBinding(ds, TableName)
+        Dim cm As CurrencyManager = grd.BindingContext(ds, TableName)
+        CType(cm.List, DataView).AllowNew = False
+        If cm.Count > 0 Then grd.CurrentRowIndex = cm.Position
+    End Sub
+
+    '-----------------------------------------------------------------------------------------------------------------
     ' エラープロバイダのエラー表示をクリア
     '-----------------------------------------------------------------------------------------------------------------
     Public Sub ClearErrorProvider(ByVal ep As ErrorProvider, ByVal ctrls As Object)
