@@ -43,6 +43,8 @@ Public Class ContentsEditingTests
             Assert.Equal(1, k.grdResult.CurrentRowIndex)
             k.btnMoveFirst.PerformClick()
             Assert.Equal(0, k.grdResult.CurrentRowIndex)
+            ClickRowHeader(k.grdResult, k.grdResult.GetCellBounds(1, 0))
+            Assert.Equal("2 / 2", k.lblDataCount.Text)
 
             k.txtKensaku1.Text = "X"
             k.btn検索.PerformClick()
@@ -92,11 +94,32 @@ Public Class ContentsEditingTests
         End Using
     End Sub
 
-    ' A click on the row header left of the cell r, as the mouse gives it to the list: focus, then
-    ' the button press.
+    ' A mouse click at (x, y) in the list as the window system hands it over: the button press,
+    ' which focuses the list when it can take focus, then the release.
+    Private Sub Click(ByVal grd As DataGrid, ByVal x As Integer, ByVal y As Integer)
+        For Each msg In {&H201, &H202}
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {Message.Create(grd.Handle, msg, New IntPtr(1), New IntPtr(y << 16 Or x))})
+        Next
+    End Sub
+
+    ' A click on the row header left of the cell r.
     Private Sub ClickRowHeader(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
-        grd.Select()
-        GetType(DataGrid).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New MouseEventArgs(MouseButtons.Left, 1, r.X - 5, r.Y + 2, 0)})
+        Click(grd, r.X - 5, r.Y + 2)
+    End Sub
+
+    ' On an empty list, clicks into it and on its row-header column, the move buttons, 削除 and 選択
+    ' change nothing: no message, no row picked, the counter reads 0 / 0 and the list tab stays.
+    Private Sub EmptyListDoesNothing(ByVal f As Form)
+        Dim grd As DataGrid = Dialogs.Member(f, "grdResult")
+        Click(grd, grd.Width \ 2, grd.Height \ 2)
+        Click(grd, 5, 30)
+        Dim editor = Not (TypeOf f Is frmContentsKensaku OrElse TypeOf f Is frmUserKensaku)
+        For Each b In {"btnMoveLast", "btnMoveNext", "btnMovePrev", "btnMoveFirst", "btn選択"}.Concat(If(editor, {"btn削除"}, {}))
+            Assert.Empty(Dialogs.Run(Sub() Dialogs.Member(f, b).PerformClick(), DialogResult.Yes))
+        Next
+        Assert.Equal("0 / 0", Dialogs.Member(f, "lblDataCount").Text)
+        Assert.Equal(DialogResult.None, f.DialogResult)
+        If editor Then Assert.Equal(0, Dialogs.Member(f, "TabControl1").SelectedIndex)
     End Sub
 
     ' The last row, picked by its row header, then the first, then the only one; each time < and
@@ -122,6 +145,45 @@ Public Class ContentsEditingTests
                     ClickRowHeader(grd, first)
                     Assert.Equal(shown, Dialogs.Member(f, "lblDataCount").Text & ":" & box.Text)
                 Next
+                EmptyListDoesNothing(f)
+            End Using
+        Next
+    End Sub
+
+    ' A page with no questions or results and a contents with no pages; then a question added to
+    ' the empty list can be picked.
+    <Fact>
+    Public Sub EditorsWithAnEmptyListChangeNothing()
+        Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '1', 'test'), ('K1', 2, '2', 'test')")
+        Db.Exec("INSERT INTO tbl_question (contents_code, seqno, mondai_bangou, mondai_seqno) VALUES ('K1', 1, 1, 1)")
+        Db.Exec("INSERT INTO tbl_seiseki (contents_code, seqno, mondai_bangou, user_code) VALUES ('K1', 1, 1, 'U1')")
+        For Each f As Form In {Page(New frmMondaiEditor, "2"), Page(New frmSeiseki2, "2"), Detail("K2")}
+            Using f
+                EmptyListDoesNothing(f)
+            End Using
+        Next
+        Assert.Equal(4L, Db.Scalar("SELECT (SELECT count(*) FROM tbl_contents_detail) + (SELECT count(*) FROM tbl_question) + (SELECT count(*) FROM tbl_seiseki)"))
+
+        Using m = Page(New frmMondaiEditor, "2")
+            m.btn新規追加.PerformClick()
+            FillQuestion(m, "1", "10")
+            Assert.Empty(Dialogs.Run(Sub() m.btn登録.PerformClick()))
+            m.TabControl1.SelectedIndex = 0
+            m.btnクリア.PerformClick()
+            ClickRowHeader(m.grdResult, m.grdResult.GetCellBounds(0, 0))
+            Assert.Equal("1 / 1:1", m.lblDataCount.Text & ":" & m.txtMondai_bangou.Text)
+        End Using
+    End Sub
+
+    ' Both search screens before a search and after one that finds nothing.
+    <Fact>
+    Public Sub SearchScreensWithNoResultsPickNothing()
+        For Each k As Form In {New frmContentsKensaku, New frmUserKensaku}
+            Using Dialogs.Shown(k)
+                EmptyListDoesNothing(k)
+                Dialogs.Member(k, "txtKensaku1").Text = "Z9"
+                Dialogs.Member(k, "btn検索").PerformClick()
+                EmptyListDoesNothing(k)
             End Using
         Next
     End Sub

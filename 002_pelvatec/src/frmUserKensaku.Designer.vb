@@ -215,8 +215,7 @@ Partial Class frmUserKensaku
         '
         Me.grdResult.AlternatingBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.grdResult.CaptionVisible = False
-        Me.grdResult.DataMember = "tbl_user"
-        Me.grdResult.DataSource = Me.DsNayutadb1
+        Me.grdResult.Enabled = False
         Me.grdResult.HeaderForeColor = System.Drawing.SystemColors.ControlText
         Me.grdResult.Location = New System.Drawing.Point(8, 92)
         Me.grdResult.Name = "grdResult"

@@ -626,27 +626,28 @@ Module mdlPelvatec
     '-----------------------------------------------------------------------------------------------------------------
     '　一覧グリッドの表の行を入れ替える
     '　（Mono の読み取り専用 DataGrid は、表示中の表が空から行を持つと行の選択が効かなくなるため、
-    '　　入れ替えの間はグリッドを表から外し、入れ替え後に結び直す）
+    '　　入れ替えの間はグリッドを表から外し、入れ替え後に結び直す。表が空のときは結ばずに一覧を
+    '　　使えなくする。結んだ空の一覧は現在行を 0 と答え、クリックで行のない編集を始めるが、
+    '　　外した一覧の現在行は -1 で、各画面の「データなし」の判定が効く）
     '-----------------------------------------------------------------------------------------------------------------
     Public Sub GridUpdate(ByVal grd As DataGrid, ByVal ds As DataSet, ByVal TableName As String, ByVal Update As Action)
         grd.DataSource = Nothing
         Update()
-        grd.SetDataBinding(ds, TableName)
+        grd.Enabled = ds.Tables(TableName).Rows.Count > 0
+        If grd.Enabled Then grd.SetDataBinding(ds, TableName)
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------
     '　一覧グリッドの表から行を取り除く
     '　（削除の印だけを付けた行はファイル出力で読めないため、表から除く。Mono の DataGrid は、
     '　　現在の行が消えても現在行を動かさず、行見出しの選択も残すため、グリッドを結んだまま除き、
-    '　　結び直して現在行を一覧の位置に合わせる。空になった読み取り専用の一覧は、クリックで新しい行を
-    '　　編集させない）
+    '　　結び直して現在行を一覧の位置に合わせる。空になった一覧は GridUpdate と同じく外して使えなくする）
     '-----------------------------------------------------------------------------------------------------------------
     Public Sub GridRemove(ByVal grd As DataGrid, ByVal ds As DataSet, ByVal TableName As String, ByVal Row As DataRow)
         ds.Tables(TableName).Rows.Remove(Row)
-        grd.SetDataBinding(ds, TableName)
-        Dim cm As CurrencyManager = grd.BindingContext(ds, TableName)
-        CType(cm.List, DataView).AllowNew = False
-        If cm.Count > 0 Then grd.CurrentRowIndex = cm.Position
+        grd.Enabled = ds.Tables(TableName).Rows.Count > 0
+        grd.SetDataBinding(If(grd.Enabled, ds, Nothing), TableName)
+        If grd.Enabled Then grd.CurrentRowIndex = grd.BindingContext(ds, TableName).Position
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------
