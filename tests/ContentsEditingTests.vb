@@ -45,6 +45,9 @@ Public Class ContentsEditingTests
             Assert.Equal(0, k.grdResult.CurrentRowIndex)
             ClickRowHeader(k.grdResult, k.grdResult.GetCellBounds(1, 0))
             Assert.Equal("2 / 2", k.lblDataCount.Text)
+            Assert.Empty(Dialogs.Run(Sub() PressDelete(k.grdResult), DialogResult.Yes))
+            Click(k.grdResult, k.grdResult.GetCellBounds(1, 0).X + 2, k.grdResult.GetCellBounds(1, 0).Y + 2)
+            Assert.Equal({"K2", "X3", "2 / 2"}, {k.grdResult(0, 0), k.grdResult(1, 0), k.lblDataCount.Text})
 
             k.txtKensaku1.Text = "X"
             k.btn検索.PerformClick()
@@ -85,6 +88,9 @@ Public Class ContentsEditingTests
             Db.Exec("INSERT INTO tbl_shitsumonhyou VALUES ('K1', 2, 1, '', 'x', '', '', 'x', '', '')")
             d.grdResult.CurrentRowIndex = 1
             Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.No)
+            Click(d.grdResult, d.grdResult.GetCellBounds(1, 1).X + 2, d.grdResult.GetCellBounds(1, 1).Y + 2)
+            Assert.StartsWith("データの削除|", Assert.Single(Dialogs.Run(Sub() PressDelete(d.grdResult), DialogResult.No)))
+            Assert.Equal("2 / 3", d.lblDataCount.Text)
             Assert.Equal(3L, Db.Scalar("SELECT count(*) FROM tbl_contents_detail"))
             d.btn新規追加.PerformClick()
             d.TabControl1.SelectedIndex = 0
@@ -94,17 +100,32 @@ Public Class ContentsEditingTests
         End Using
     End Sub
 
+    ' Hands the message m to the window procedure of c.
+    Private Shared Sub Send(ByVal c As Control, ByVal m As Message)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {m})
+    End Sub
+
     ' A mouse click at (x, y) in the list as the window system hands it over: the button press,
     ' which focuses the list when it can take focus, then the release.
-    Private Sub Click(ByVal grd As DataGrid, ByVal x As Integer, ByVal y As Integer)
+    Friend Shared Sub Click(ByVal grd As DataGrid, ByVal x As Integer, ByVal y As Integer)
         For Each msg In {&H201, &H202}
-            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {Message.Create(grd.Handle, msg, New IntPtr(1), New IntPtr(y << 16 Or x))})
+            Send(grd, Message.Create(grd.Handle, msg, New IntPtr(1), New IntPtr(y << 16 Or x)))
         Next
     End Sub
 
     ' A click on the row header left of the cell r.
-    Private Sub ClickRowHeader(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
+    Friend Shared Sub ClickRowHeader(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
         Click(grd, r.X - 5, r.Y + 2)
+    End Sub
+
+    ' The Delete key as the message loop hands it over to the window's active control, which a click
+    ' in the list makes the list or its cell box: first for preprocessing, then, unless that took it,
+    ' to the control itself.
+    Friend Shared Sub PressDelete(ByVal grd As DataGrid)
+        Dim c = grd.FindForm().ActiveControl
+        Assert.Same(grd, If(c.Parent Is grd, grd, c))
+        Dim m = Message.Create(c.Handle, &H100, New IntPtr(Keys.Delete), IntPtr.Zero)
+        If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Send(c, m)
     End Sub
 
     ' On an empty list, clicks into it and on its row-header column, the move buttons, 削除 and 選択
@@ -122,8 +143,9 @@ Public Class ContentsEditingTests
         If editor Then Assert.Equal(0, Dialogs.Member(f, "TabControl1").SelectedIndex)
     End Sub
 
-    ' The last row, picked by its row header, then the first, then the only one; each time < and
-    ' a click on the first row header follow.
+    ' The last row, picked by its row header, by 削除; then by the Delete key the first, picked by
+    ' its row header, and the only one, picked by its cell, whose cell box goes with it; each time <
+    ' and a click on the first row header follow.
     <Fact>
     Public Sub DeletingTheLastRowLeavesTheListWorking()
         Db.Exec("INSERT INTO tbl_contents_detail (contents_code, seqno, contents_name, syurui) VALUES ('K1', 1, '1', 'test'), ('K1', 2, '2', 'test'), ('K1', 3, '3', 'test')")
@@ -138,13 +160,20 @@ Public Class ContentsEditingTests
                 Dialogs.Member(f, "btn新規追加").PerformClick()
                 Dialogs.Member(f, "TabControl1").SelectedIndex = 0
                 For Each shown In {"1 / 2:1", "1 / 1:2", "0 / 0:"}
-                    Dialogs.Member(f, "btn削除").Select()
-                    Dialogs.Run(Sub() Dialogs.Member(f, "btn削除").PerformClick(), DialogResult.Yes)
+                    If shown = "1 / 2:1" Then
+                        Dialogs.Member(f, "btn削除").Select()
+                        Dialogs.Run(Sub() Dialogs.Member(f, "btn削除").PerformClick(), DialogResult.Yes)
+                    Else
+                        If shown = "0 / 0:" Then Click(grd, grd.GetCellBounds(0, 2).X + 2, first.Y + 2)
+                        Assert.Single(Dialogs.Run(Sub() PressDelete(grd), DialogResult.Yes))
+                    End If
+                    Dialogs.Member(f, "btnMovePrev").Select()
                     Dialogs.Member(f, "btnMovePrev").PerformClick()
                     Assert.Equal(shown, Dialogs.Member(f, "lblDataCount").Text & ":" & box.Text)
                     ClickRowHeader(grd, first)
                     Assert.Equal(shown, Dialogs.Member(f, "lblDataCount").Text & ":" & box.Text)
                 Next
+                Assert.DoesNotContain(grd.Controls.OfType(Of DataGridTextBox)(), Function(c) c.Visible)
                 EmptyListDoesNothing(f)
             End Using
         Next
@@ -316,6 +345,8 @@ Public Class ContentsEditingTests
                                 Dim k = CType(f, frmUserKensaku)
                                 k.txtKensaku2.Text = "二"
                                 k.btn検索.PerformClick()
+                                ClickRowHeader(k.grdResult, k.grdResult.GetCellBounds(0, 0))
+                                PressDelete(k.grdResult)
                                 k.btn選択.PerformClick()
                             End Sub)
             Assert.Equal("U2:二郎", s.txtUser_code.Text & ":" & s.txtUser_name.Text)

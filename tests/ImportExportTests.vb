@@ -65,14 +65,16 @@ Public Class ImportExportTests
         Assert.Equal(before, Rows(table))
     End Sub
 
+    ' The first row deleted by the Delete key after a click on its row header.
     <Theory>
     <InlineData("tbl_contents_detail")>
     <InlineData("tbl_question")>
     <InlineData("tbl_seiseki")>
     Public Sub ExportRightAfterADeleteHoldsTheRemainingRows(ByVal table As String)
         Using f = Screen(table)
-            Dim b As Button = Dialogs.Member(f, "btn削除")
-            Dialogs.Run(Sub() b.PerformClick(), DialogResult.Yes)
+            Dim grd As DataGrid = Dialogs.Member(f, "grdResult")
+            ContentsEditingTests.ClickRowHeader(grd, grd.GetCellBounds(0, 0))
+            Dialogs.Run(Sub() ContentsEditingTests.PressDelete(grd), DialogResult.Yes)
             Dim remaining = Rows(table)
             For Each kind In {"csv", "xls"}
                 Assert.Empty(Click(f, "btnOutput", Path.Combine(Folder, table & "." & kind)))

@@ -22,7 +22,7 @@ Partial Class frmContentsEditorDetail
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
-    Friend WithEvents grdResult As System.Windows.Forms.DataGrid
+    Friend WithEvents grdResult As ResultGrid
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label

@@ -42,7 +42,7 @@ Partial Class frmContentsKensaku
     Friend WithEvents lblDataCount As System.Windows.Forms.Label
     Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
     Friend WithEvents DataGridTextBoxColumn4 As System.Windows.Forms.DataGridTextBoxColumn
-    Friend WithEvents grdResult As System.Windows.Forms.DataGrid
+    Friend WithEvents grdResult As ResultGrid
     Friend WithEvents DataGridTextBoxColumn9 As System.Windows.Forms.DataGridTextBoxColumn
     'メモ: 以下のプロシージャは、Windows フォーム デザイナで必要です。
     '     デザイナで修正しないで下さい。
@@ -62,7 +62,7 @@ Partial Class frmContentsKensaku
         Me.btnMoveLast = New System.Windows.Forms.Button
         Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
         Me.btnMovePrev = New System.Windows.Forms.Button
-        Me.grdResult = New System.Windows.Forms.DataGrid
+        Me.grdResult = New ResultGrid
         Me.DsNayutadb1 = New pelvatec.dsNayutadb
         Me.DataGridTableStyle2 = New System.Windows.Forms.DataGridTableStyle
         Me.DataGridTextBoxColumn4 = New System.Windows.Forms.DataGridTextBoxColumn

@@ -49,7 +49,7 @@ Partial Class frmMondaiEditor
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents StatusBarPanel2 As System.Windows.Forms.StatusBarPanel
     Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-    Friend WithEvents grdResult As System.Windows.Forms.DataGrid
+    Friend WithEvents grdResult As ResultGrid
     Friend WithEvents btn削除 As System.Windows.Forms.Button
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents txtTourokusya_name As System.Windows.Forms.TextBox

@@ -44,7 +44,7 @@ Partial Public Class frmMondaiEditor
         Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
         Me.TabControl1 = New System.Windows.Forms.TabControl
         Me.TabPage1 = New System.Windows.Forms.TabPage
-        Me.grdResult = New System.Windows.Forms.DataGrid
+        Me.grdResult = New ResultGrid
         Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
         Me.DataGridTextBoxColumn1 = New System.Windows.Forms.DataGridTextBoxColumn
         Me.DataGridTextBoxColumn2 = New System.Windows.Forms.DataGridTextBoxColumn

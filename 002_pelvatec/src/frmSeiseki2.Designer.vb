@@ -29,7 +29,7 @@ Partial Class frmSeiseki2
     Friend WithEvents txtTourokusya_name As System.Windows.Forms.TextBox
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents txtTensu As System.Windows.Forms.TextBox
-    Friend WithEvents grdResult As System.Windows.Forms.DataGrid
+    Friend WithEvents grdResult As ResultGrid
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents lblDataCount As System.Windows.Forms.Label
@@ -154,7 +154,7 @@ Partial Class frmSeiseki2
         Me.Label18 = New System.Windows.Forms.Label
         Me.TabControl1 = New System.Windows.Forms.TabControl
         Me.TabPage1 = New System.Windows.Forms.TabPage
-        Me.grdResult = New System.Windows.Forms.DataGrid
+        Me.grdResult = New ResultGrid
         Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
         Me.DataGridTextBoxColumn1 = New System.Windows.Forms.DataGridTextBoxColumn
         Me.DataGridTextBoxColumn2 = New System.Windows.Forms.DataGridTextBoxColumn

@@ -46,7 +46,7 @@ Partial Class frmUserKensaku
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     Friend WithEvents lblDataCount As System.Windows.Forms.Label
     Friend WithEvents DataGridTextBoxColumn4 As System.Windows.Forms.DataGridTextBoxColumn
-    Friend WithEvents grdResult As System.Windows.Forms.DataGrid
+    Friend WithEvents grdResult As ResultGrid
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
@@ -64,7 +64,7 @@ Partial Class frmUserKensaku
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
         Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
-        Me.grdResult = New System.Windows.Forms.DataGrid
+        Me.grdResult = New ResultGrid
         Me.DsNayutadb1 = New pelvatec.dsNayutadb
         Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
         Me.DataGridTextBoxColumn1 = New System.Windows.Forms.DataGridTextBoxColumn

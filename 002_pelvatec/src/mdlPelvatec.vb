@@ -660,3 +660,27 @@ Module mdlPelvatec
     End Sub
 
 End Module
+
+'-----------------------------------------------------------------------------------------------------------------
+'　一覧グリッド（検索・編集画面の読み取り専用の一覧）
+'　（Mono の DataGrid は Delete キーを自分で処理し、行見出しで選んだ行は確認なしに一覧からだけ除き、
+'　　セルを選んだときはセルの入力欄に渡すため、グリッドの KeyDown が起きない。
+'　　Delete キーは、削除ボタンを押したときと同じくセルの入力欄を閉じてからグリッドの KeyDown に渡し、
+'　　各画面の削除処理に任せる。また、表から外した一覧からフォーカスが離れると Mono の DataGrid は
+'　　例外を出すため、Delete キーで最後の行を削除した一覧を離れるときは編集の終了を行わない）
+'-----------------------------------------------------------------------------------------------------------------
+Public Class ResultGrid
+    Inherits DataGrid
+
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+        If (keyData And Keys.KeyCode) <> Keys.Delete Then Return MyBase.ProcessDialogKey(keyData)
+        CancelEditing()
+        OnKeyDown(New KeyEventArgs(keyData))
+        Return True
+    End Function
+
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        If ListManager IsNot Nothing Then MyBase.OnLeave(e)
+    End Sub
+
+End Class
