@@ -46,7 +46,7 @@ Public Class ContentsEditingTests
             ClickRowHeader(k.grdResult, k.grdResult.GetCellBounds(1, 0))
             Assert.Equal("2 / 2", k.lblDataCount.Text)
             Assert.Empty(Dialogs.Run(Sub() PressDelete(k.grdResult), DialogResult.Yes))
-            Click(k.grdResult, k.grdResult.GetCellBounds(1, 0).X + 2, k.grdResult.GetCellBounds(1, 0).Y + 2)
+            ClickCell(k.grdResult, k.grdResult.GetCellBounds(1, 0))
             Assert.Equal({"K2", "X3", "2 / 2"}, {k.grdResult(0, 0), k.grdResult(1, 0), k.lblDataCount.Text})
 
             k.txtKensaku1.Text = "X"
@@ -88,7 +88,7 @@ Public Class ContentsEditingTests
             Db.Exec("INSERT INTO tbl_shitsumonhyou VALUES ('K1', 2, 1, '', 'x', '', '', 'x', '', '')")
             d.grdResult.CurrentRowIndex = 1
             Dialogs.Run(Sub() d.btn削除.PerformClick(), DialogResult.No)
-            Click(d.grdResult, d.grdResult.GetCellBounds(1, 1).X + 2, d.grdResult.GetCellBounds(1, 1).Y + 2)
+            ClickCell(d.grdResult, d.grdResult.GetCellBounds(1, 1))
             Assert.StartsWith("データの削除|", Assert.Single(Dialogs.Run(Sub() PressDelete(d.grdResult), DialogResult.No)))
             Assert.Equal("2 / 3", d.lblDataCount.Text)
             Assert.Equal(3L, Db.Scalar("SELECT count(*) FROM tbl_contents_detail"))
@@ -116,6 +116,11 @@ Public Class ContentsEditingTests
     ' A click on the row header left of the cell r.
     Friend Shared Sub ClickRowHeader(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
         Click(grd, r.X - 5, r.Y + 2)
+    End Sub
+
+    ' A click into the cell r.
+    Private Shared Sub ClickCell(ByVal grd As DataGrid, ByVal r As Drawing.Rectangle)
+        Click(grd, r.X + 2, r.Y + 2)
     End Sub
 
     ' The Delete key as the message loop hands it over to the window's active control, which a click
@@ -164,7 +169,7 @@ Public Class ContentsEditingTests
                         Dialogs.Member(f, "btn削除").Select()
                         Dialogs.Run(Sub() Dialogs.Member(f, "btn削除").PerformClick(), DialogResult.Yes)
                     Else
-                        If shown = "0 / 0:" Then Click(grd, grd.GetCellBounds(0, 2).X + 2, first.Y + 2)
+                        If shown = "0 / 0:" Then ClickCell(grd, grd.GetCellBounds(0, 2))
                         Assert.Single(Dialogs.Run(Sub() PressDelete(grd), DialogResult.Yes))
                     End If
                     Dialogs.Member(f, "btnMovePrev").Select()
